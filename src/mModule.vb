@@ -1,0 +1,47 @@
+Imports System.IO
+
+Public Class NodeSorter
+    Implements IComparer
+
+    Public Function Compare( _
+       ByVal x As Object, _
+       ByVal y As Object) As Integer _
+    Implements IComparer.Compare
+
+        ' A "disk" node on the left always sorts first, folders sort before files, and equal tags
+        ' order by text, ignoring case.
+        Dim l1 As TreeNode = DirectCast(x, TreeNode)
+        Dim l2 As TreeNode = DirectCast(y, TreeNode)
+
+        'discs mustn't be sorted
+
+        If l1.Tag = "disk" Then Return -1
+
+        'folders must be always above files
+
+        If l1.Tag = "folder" Then
+            If l2.Tag = "file" Then Return -1
+        ElseIf l2.Tag = "folder" Then
+            Return 1
+        End If
+
+        'folders from up to down
+        If l1.Tag = "folder" AndAlso l2.Tag = "file" Then Return -1
+        'files from down to up
+        If l1.Tag = "file" AndAlso l2.Tag = "folder" Then Return 1
+
+        'if folders and files have the same TAG
+
+        Return StrComp(l1.Text, l2.Text, CompareMethod.Text)
+
+    End Function
+End Class
+
+''' <summary>
+''' The View and UserSet field types must also be serializable.
+''' </summary>
+<Serializable()> _
+Public Class MyProps
+    Public View As New View
+    Public UserSet As New UserSet
+End Class
