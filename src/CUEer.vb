@@ -512,7 +512,7 @@ Class CUEer
                   Track.items.Add(TRAC)
                ElseIf s.StartsWith("REM", Pref.comparison) Then
                   Dim TRAC As mCUE.CUEstring
-                  TRAC.Type = mCUE.ElType.REM
+                  TRAC.Type = mCUE.ElType.[REM]
                   TRAC.Value = s.Substring(3).Trim(Pref.delimiter)
                   Track.items.Add(TRAC)
                ElseIf s.StartsWith("INDEX 00", Pref.comparison) Then

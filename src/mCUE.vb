@@ -34,7 +34,7 @@ Module mCUE
         ARRANGER = 11
         MESSAGE = 12
         ISRC = 13
-        REM = 14
+        [REM] = 14
         INDEX00 = 15
         INDEX01 = 16
         PREGAP = 17

@@ -44,4 +44,34 @@ End Class
 Public Class MyProps
     Public View As New View
     Public UserSet As New UserSet
+
+    ''' <summary>
+    ''' The settings file in the user's application-data folder.
+    ''' </summary>
+    Public Shared Function FileName() As String
+        Return Path.Combine(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "CUE Corrector"), "Settings.xml")
+    End Function
+
+    ''' <summary>
+    ''' Reads the settings; a missing or unreadable file gives the defaults.
+    ''' </summary>
+    Public Shared Function Load(ByVal FileName As String) As MyProps
+        If File.Exists(FileName) Then
+            Try
+                Using sr As New StreamReader(FileName)
+                    Return CType(New Xml.Serialization.XmlSerializer(GetType(MyProps)).Deserialize(sr), MyProps)
+                End Using
+            Catch ex As Exception
+            End Try
+        End If
+        Return New MyProps
+    End Function
+
+    Public Sub Save(ByVal FileName As String)
+        Directory.CreateDirectory(Path.GetDirectoryName(FileName))
+        Using sw As New StreamWriter(FileName)
+            Dim xs As New Xml.Serialization.XmlSerializer(GetType(MyProps))
+            xs.Serialize(sw, Me)
+        End Using
+    End Sub
 End Class
