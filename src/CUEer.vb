@@ -207,9 +207,9 @@ Class CUEer
          End If
       Else
          ' Track numbers follow this collection order: grouped by extension as listed in
-         ' extAudioFiles, then in the order GetFiles returns.
+         ' extAudioFiles, then by name, the order GetFiles gives on Windows (Mono gives none).
          For Each ext As String In mCUE.myAppPref.extAudioFiles
-            tmpFILe.AddRange(IO.Directory.GetFiles(FileName, "*." & ext, IO.SearchOption.TopDirectoryOnly))
+            tmpFILe.AddRange(IO.Directory.GetFiles(FileName, "*." & ext, IO.SearchOption.TopDirectoryOnly).OrderBy(Function(f) f, StringComparer.OrdinalIgnoreCase))
          Next
          ' With no audio files, only TypeOfRipe changes; the title and lists are left as they
          ' were.

@@ -25,6 +25,8 @@ Partial Class frmMain
         Me.msMain = New System.Windows.Forms.MenuStrip
         Me.tsmiFile = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOpenCUE = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiOpenFolder = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiOpenLOG = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiExit = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOptions = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAlwaysOnTop = New System.Windows.Forms.ToolStripMenuItem
@@ -54,6 +56,7 @@ Partial Class frmMain
         Me.tbCatalog = New System.Windows.Forms.TextBox
         Me.tbCUE = New System.Windows.Forms.TextBox
         Me.ofdOpen = New System.Windows.Forms.OpenFileDialog
+        Me.fbdFolder = New System.Windows.Forms.FolderBrowserDialog
         Me.msMain.SuspendLayout()
         Me.scMain.Panel1.SuspendLayout()
         Me.scMain.Panel2.SuspendLayout()
@@ -75,7 +78,7 @@ Partial Class frmMain
         '
         'tsmiFile
         '
-        Me.tsmiFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiOpenCUE, Me.tsmiExit})
+        Me.tsmiFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiOpenCUE, Me.tsmiOpenFolder, Me.tsmiOpenLOG, Me.tsmiExit})
         Me.tsmiFile.Name = "tsmiFile"
         Me.tsmiFile.Text = "&File"
         '
@@ -84,6 +87,16 @@ Partial Class frmMain
         Me.tsmiOpenCUE.Name = "tsmiOpenCUE"
         Me.tsmiOpenCUE.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
         Me.tsmiOpenCUE.Text = "Open &CUE..."
+        '
+        'tsmiOpenFolder
+        '
+        Me.tsmiOpenFolder.Name = "tsmiOpenFolder"
+        Me.tsmiOpenFolder.Text = "Open &Folder..."
+        '
+        'tsmiOpenLOG
+        '
+        Me.tsmiOpenLOG.Name = "tsmiOpenLOG"
+        Me.tsmiOpenLOG.Text = "Open &LOG..."
         '
         'tsmiExit
         '
@@ -358,6 +371,8 @@ Partial Class frmMain
     Friend WithEvents msMain As System.Windows.Forms.MenuStrip
     Friend WithEvents tsmiFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOpenCUE As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiOpenFolder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiOpenLOG As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOptions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
@@ -387,5 +402,6 @@ Partial Class frmMain
     Friend WithEvents tbCatalog As System.Windows.Forms.TextBox
     Friend WithEvents tbCUE As System.Windows.Forms.TextBox
     Friend WithEvents ofdOpen As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents fbdFolder As System.Windows.Forms.FolderBrowserDialog
 
 End Class

@@ -79,12 +79,23 @@ Public Class frmMain
             Catch ex As Exception
                 ' A folder that cannot be read stays empty.
             End Try
+            ' Mono does not sort nodes added after the sorter was set.
+            tvFolders.Sort()
         End If
     End Sub
 
+    ''' <summary>
+    ''' A CUE opens as it is, a LOG through its TOC, a folder or audio file as the folder's sheet.
+    ''' </summary>
     Private Sub tvFolders_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvFolders.AfterSelect
-        If CStr(e.Node.Tag) = "file" AndAlso IO.Path.GetExtension(e.Node.Name).ToLower = ".cue" Then
-            OpenCUE(e.Node.Name)
+        If CStr(e.Node.Tag) = "folder" Then
+            OpenFolder(e.Node.Name)
+        ElseIf CStr(e.Node.Tag) = "file" Then
+            Select Case IO.Path.GetExtension(e.Node.Name).ToLower
+                Case ".cue" : OpenCUE(e.Node.Name)
+                Case ".log" : OpenLOG(e.Node.Name)
+                Case Else : OpenFolder(IO.Path.GetDirectoryName(e.Node.Name))
+            End Select
         End If
     End Sub
 #End Region
@@ -93,6 +104,40 @@ Public Class frmMain
     Private Sub tsmiOpenCUE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiOpenCUE.Click
         ofdOpen.Filter = "CUE sheets (*.cue)|*.cue|All files (*.*)|*.*"
         If ofdOpen.ShowDialog() = Windows.Forms.DialogResult.OK Then OpenCUE(ofdOpen.FileName)
+    End Sub
+
+    Private Sub tsmiOpenFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiOpenFolder.Click
+        If fbdFolder.ShowDialog() = Windows.Forms.DialogResult.OK Then OpenFolder(fbdFolder.SelectedPath)
+    End Sub
+
+    Private Sub tsmiOpenLOG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiOpenLOG.Click
+        ofdOpen.Filter = "Rip logs (*.log)|*.log|All files (*.*)|*.*"
+        If ofdOpen.ShowDialog() = Windows.Forms.DialogResult.OK Then OpenLOG(ofdOpen.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Builds a sheet from the folder's audio files, one track each. A folder without audio
+    ''' files leaves an empty sheet and says so.
+    ''' </summary>
+    Public Sub OpenFolder(ByVal Folder As String)
+        NEWCUE = New CUEer
+        NEWCUE.VirtuelCUE(Folder, False)
+        NEWCUE.ParsingCUEFILESstr()
+        RefreshCUE(True)
+        If NEWCUE.Summary.TypeOfRipe = mCUE.TypeOfRip.unknow Then tbCUE.Text = "No audio files found in " & Folder
+    End Sub
+
+    ''' <summary>
+    ''' Builds a sheet from the TOC of a rip log. A log without a TOC changes nothing; ReadLOG
+    ''' says why.
+    ''' </summary>
+    Public Sub OpenLOG(ByVal FileName As String)
+        If mEACLog.ReadLOG(FileName, True) Then
+            NEWCUE = New CUEer
+            NEWCUE.VirtuelCUE(FileName, True)
+            NEWCUE.ParsingCUEFILESstr()
+            RefreshCUE(True)
+        End If
     End Sub
 
     ''' <summary>

@@ -23,4 +23,22 @@ Public Class OpenCUETests
         Assert.Contains("  TRACK 02 AUDIO" & vbCrLf & "    TITLE ""Unknown Title""" & vbCrLf & "    PERFORMER ""Bon Scott""", f.tbCUE.Text)
         Assert.Contains("FILE ""01 - Highway to Hell.wav"" WAVE" & vbCrLf & "  TRACK 01 AUDIO", f.tbCUE.Text)
     End Sub
+
+    <Fact>
+    Sub Tree_ListsFoldersFirst_AndOpensASelectedCUE()
+        Dim f As frmMain = MainForm()
+        Dim folder As String = NewFolder()
+        WriteText(folder, "B.cue", TwoTracks)
+        WriteText(folder, "a.log", "")
+        WriteText(folder, "notes.txt", "")
+        Directory.CreateDirectory(Path.Combine(folder, "z"))
+        Dim node As TreeNode = f.tvFolders.Nodes.Add(folder, "rip")
+        node.Tag = "folder"
+        node.Nodes.Add("")
+        node.Expand()
+        Assert.Equal({"z", "a.log", "B.cue"}, node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+        f.tvFolders.SelectedNode = node.Nodes(2)
+        Assert.Equal("Highway to Hell", f.tbTitle.Text)
+        f.tvFolders.Nodes.Remove(node)
+    End Sub
 End Class

@@ -15,6 +15,45 @@ Module TestFiles
     End Function
 
     ''' <summary>
+    ''' A 16-bit stereo 44.1 kHz WAV file holding the given sample bytes.
+    ''' </summary>
+    Function WriteWav(ByVal folder As String, ByVal name As String, ByVal data As Byte()) As String
+        Dim fileName As String = Path.Combine(folder, name)
+        Using w As New BinaryWriter(File.Create(fileName))
+            w.Write(Text.Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + data.Length)
+            w.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt ")) : w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(2))
+            w.Write(44100) : w.Write(44100 * 4) : w.Write(CShort(4)) : w.Write(CShort(16))
+            w.Write(Text.Encoding.ASCII.GetBytes("data")) : w.Write(data.Length) : w.Write(data)
+        End Using
+        Return fileName
+    End Function
+
+    ''' <summary>
+    ''' Runs action while closing every message box it opens; returns the texts they showed.
+    ''' </summary>
+    Function AnswerMessageBoxes(ByVal action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.GetType().Name.Contains("MessageBox") Then
+                                       ' Mono's message box draws its text, kept in a private field.
+                                       texts.Add(String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+                                           .Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))) & " " & f.Text)
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return texts
+    End Function
+
+    ''' <summary>
     ''' The default instance of frmMain, which every dialog talks to, shown so its settings load.
     ''' </summary>
     Function MainForm() As frmMain
