@@ -151,7 +151,7 @@ Public Class frmImport
 
         ' &HBB is EM_LINEINDEX. It returns the index of the first character of the line, or -1
         ' when the line number is past the last line.
-        Return SendMessage(rtbImport.Handle, &HBB, lineNumber, 0).ToInt32()
+        Return rtbImport.GetFirstCharIndexFromLine(lineNumber)
     End Function
 
     Private Function GetLogicalLineNumberFromIndex(ByVal index As Integer) As Integer

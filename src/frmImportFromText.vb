@@ -314,7 +314,7 @@ Public Class frmImportFromText
 
         ' A return of -1 is taken by the drawing loop to mean the line does not exist, so that
         ' line is skipped.
-        Return SendMessage(rtbImport.Handle, &HBB, lineNumber, 0).ToInt32()
+        Return rtbImport.GetFirstCharIndexFromLine(lineNumber)
     End Function
 
     Private Function GetLogicalLineNumberFromIndex(ByVal index As Integer) As Integer

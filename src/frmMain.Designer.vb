@@ -28,6 +28,10 @@ Partial Class frmMain
         Me.tsmiOpenFolder = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOpenLOG = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiExit = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiEdit = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiAdvancedTags = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiImport = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiImportFromText = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOptions = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAlwaysOnTop = New System.Windows.Forms.ToolStripMenuItem
         Me.scMain = New System.Windows.Forms.SplitContainer
@@ -70,7 +74,7 @@ Partial Class frmMain
         '
         'msMain
         '
-        Me.msMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFile, Me.tsmiOptions})
+        Me.msMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFile, Me.tsmiEdit, Me.tsmiOptions})
         Me.msMain.Location = New System.Drawing.Point(0, 0)
         Me.msMain.Name = "msMain"
         Me.msMain.Size = New System.Drawing.Size(884, 24)
@@ -102,6 +106,27 @@ Partial Class frmMain
         '
         Me.tsmiExit.Name = "tsmiExit"
         Me.tsmiExit.Text = "E&xit"
+        '
+        'tsmiEdit
+        '
+        Me.tsmiEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiAdvancedTags, Me.tsmiImport, Me.tsmiImportFromText})
+        Me.tsmiEdit.Name = "tsmiEdit"
+        Me.tsmiEdit.Text = "&Edit"
+        '
+        'tsmiAdvancedTags
+        '
+        Me.tsmiAdvancedTags.Name = "tsmiAdvancedTags"
+        Me.tsmiAdvancedTags.Text = "&Advanced Tags..."
+        '
+        'tsmiImport
+        '
+        Me.tsmiImport.Name = "tsmiImport"
+        Me.tsmiImport.Text = "&Import..."
+        '
+        'tsmiImportFromText
+        '
+        Me.tsmiImportFromText.Name = "tsmiImportFromText"
+        Me.tsmiImportFromText.Text = "Import From &Text..."
         '
         'tsmiOptions
         '
@@ -374,6 +399,10 @@ Partial Class frmMain
     Friend WithEvents tsmiOpenFolder As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOpenLOG As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiAdvancedTags As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiImportFromText As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOptions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents scMain As System.Windows.Forms.SplitContainer

@@ -282,6 +282,108 @@ Public Class frmMain
     End Function
 #End Region
 
+#Region "Edit"
+    Private Sub AlbumField_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbPerformer.TextChanged, _
+        tbTitle.TextChanged, tbGenre.TextChanged, tbYear.TextChanged, tbDiscID.TextChanged, tbComment.TextChanged, tbCatalog.TextChanged
+        If isLoading Then Exit Sub
+        NEWCUE.Title.Performer = tbPerformer.Text
+        NEWCUE.Title.Title = tbTitle.Text
+        NEWCUE.Title.Genre = tbGenre.Text
+        NEWCUE.Title.Year = tbYear.Text
+        NEWCUE.Title.DiscID = tbDiscID.Text
+        NEWCUE.Title.Comment = tbComment.Text
+        NEWCUE.Title.Catalog = tbCatalog.Text
+        RefreshCUE(False)
+    End Sub
+
+    ''' <summary>
+    ''' The grid column that edits each element type.
+    ''' </summary>
+    Private Function ColumnType(ByVal Column As String) As mCUE.ElType
+        Select Case Column
+            Case "Performer" : Return mCUE.ElType.Performer
+            Case "Title" : Return mCUE.ElType.Title
+            Case "Songwriter" : Return mCUE.ElType.SONGWRITER
+            Case Else : Return mCUE.ElType.UnKnowElem
+        End Select
+    End Function
+
+    Private Sub dgvMain_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMain.CellValueChanged
+        If isLoading OrElse e.RowIndex < 0 Then Exit Sub
+        Dim EType As mCUE.ElType = ColumnType(dgvMain.Columns(e.ColumnIndex).Name)
+        If EType = mCUE.ElType.UnKnowElem Then Exit Sub
+        SetTag(e.RowIndex, EType, CStr(dgvMain.Rows(e.RowIndex).Cells(e.ColumnIndex).Value))
+        RefreshCUE(False)
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmAdvancedTags on the selected track; OK saves the track it shows.
+    ''' </summary>
+    Private Sub tsmiAdvancedTags_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAdvancedTags.Click
+        If dgvMain.SelectedRows.Count = 0 Then Exit Sub
+        Dim f As New frmAdvancedTags
+        f.CurNum = dgvMain.SelectedRows(0).Index
+        f.MaxNum = dgvMain.Rows.Count - 1
+        SetTagsValues(f)
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            GetMoreTagValue(f)
+            SetTags(dgvMain.Rows(f.CurNum), f.CurNum, f.MaxNum)
+            RefreshCUE(False)
+        End If
+        f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmImport; on OK its rows go into the tracks and the masks are stored.
+    ''' </summary>
+    Private Sub tsmiImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImport.Click
+        Dim f As New frmImport
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Props.UserSet.SelectedImportMask = f.cbMask.Text
+            Props.UserSet.ImportMask = f.cbMask.Items.Cast(Of Object).Select(Function(m) CStr(m)).ToArray()
+            ImportTracks(f.dgvMain)
+        End If
+        f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the rows of an import grid (Num, Performer, Title, Songwriter) into the tracks in
+    ''' order. An empty cell leaves the track's value as it is; Num replaces the track number.
+    ''' </summary>
+    Public Sub ImportTracks(ByVal grid As DataGridView)
+        For i As Integer = 0 To Math.Min(grid.Rows.Count, NEWCUE.Tracks.Count) - 1
+            For Each column As String In {"Num", "Performer", "Title", "Songwriter"}
+                Dim value As String = CStr(grid.Rows(i).Cells(column).Value)
+                If value = "" Then Continue For
+                If column = "Num" Then
+                    Dim track As String = GetTag(i, mCUE.ElType.Track)
+                    SetTag(i, mCUE.ElType.Track, value & track.Substring(Math.Max(track.IndexOf(" "), 0)))
+                Else
+                    SetTag(i, ColumnType(column), value)
+                End If
+            Next
+        Next
+        RefreshCUE(True)
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmImportFromText with the track titles; on OK its items become the titles.
+    ''' </summary>
+    Private Sub tsmiImportFromText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImportFromText.Click
+        Dim f As New frmImportFromText
+        For i As Integer = 0 To NEWCUE.Tracks.Count - 1
+            f.dgwImport.Rows.Add(GetTag(i, mCUE.ElType.Track).Split(" "c)(0), GetTag(i, mCUE.ElType.Title))
+        Next
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            For i As Integer = 0 To Math.Min(f.dgwImport.Rows.Count, NEWCUE.Tracks.Count) - 1
+                SetTag(i, mCUE.ElType.Title, CStr(f.dgwImport.Rows(i).Cells("Item").Value))
+            Next
+            RefreshCUE(True)
+        End If
+        f.Dispose()
+    End Sub
+#End Region
+
 #Region "Track tags"
     ''' <summary>
     ''' The value of the first element of EType in track Num, or "" when it has none.
@@ -294,7 +396,8 @@ Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Writes Value into the first element of EType in track Num. A track without one gets it:
+    ''' Writes Value into the first element of EType in track Num. A track without one gets it,
+    ''' unless Value is empty:
     ''' INDEX 01 and POSTGAP at its end (before a trailing FILE line), INDEX 00 before INDEX 01,
     ''' the rest before the first index or gap.
     ''' </summary>
@@ -309,6 +412,8 @@ Public Class frmMain
                 Exit Sub
             End If
         Next
+        ' An empty value gives no new element.
+        If Value = "" Then Exit Sub
         Dim pos As Integer = items.Count
         If pos > 0 AndAlso items(pos - 1).Type = mCUE.ElType.File Then pos -= 1
         If EType <> mCUE.ElType.INDEX01 AndAlso EType <> mCUE.ElType.POSTGAP Then

@@ -54,6 +54,33 @@ Module TestFiles
     End Function
 
     ''' <summary>
+    ''' Runs handle on the first dialog of type T that opens while the caller's ShowDialog runs.
+    ''' </summary>
+    Sub OnDialog(Of T As Form)(ByVal handle As Action(Of T))
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                   If f IsNot Nothing AndAlso f.Visible Then
+                                       timer.Stop()
+                                       handle(f)
+                                   End If
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Opens a CUE of three tracks in the main window.
+    ''' </summary>
+    Function OpenThreeTracks() As frmMain
+        Dim f As frmMain = MainForm()
+        f.OpenCUE(WriteText(NewFolder(), "three.cue", "PERFORMER ""Band""" & vbLf & "TITLE ""Album""" & vbLf & "FILE ""a.wav"" WAVE" & vbLf & _
+            "  TRACK 01 AUDIO" & vbLf & "    TITLE ""One""" & vbLf & "    INDEX 01 00:00:00" & vbLf & _
+            "  TRACK 02 AUDIO" & vbLf & "    TITLE ""Two""" & vbLf & "    INDEX 01 03:00:00" & vbLf & _
+            "  TRACK 03 AUDIO" & vbLf & "    TITLE ""Three""" & vbLf & "    INDEX 01 06:00:00" & vbLf))
+        Return f
+    End Function
+
+    ''' <summary>
     ''' The default instance of frmMain, which every dialog talks to, shown so its settings load.
     ''' </summary>
     Function MainForm() As frmMain
