@@ -186,6 +186,32 @@ Public Class UserSet
     Public CopySourceFile As Boolean = False
     Public CoverFormat As mImage.ePictureFormat = mImage.ePictureFormat.jpg
     Public CoverSearchOption As IO.SearchOption = IO.SearchOption.AllDirectories
+    ''' <summary>
+    ''' The masks a correction names the folder, the CUE (with LOG and CDTEXTFILE) and the track
+    ''' files by, with the saved lists of frmMaskEditor.
+    ''' </summary>
+    Public FolderMask As String = "%performer% - %year% - %title%"
+    Public FolderMasks As String() = {"%performer% - %year% - %title%", "%year% - %title%"}
+    Public CUEMask As String = "%performer% - %title%"
+    Public CUEMasks As String() = {"%performer% - %title%"}
+    Public TrackMask As String = "%NN% - %tracktitle%"
+    Public TrackMasks As String() = {"%NN% - %tracktitle%", "%NN%. %trackperformer% - %tracktitle%"}
+    ''' <summary>
+    ''' The extension a corrected FILE line names: an mCUE.sExtType value (mCUE is not public).
+    ''' </summary>
+    Public ExtType As Integer = mCUE.sExtType.correct
+    Public MoveImages As Boolean = False
+    Public ImagesFolder As String = "Covers"
+    ''' <summary>
+    ''' More folders to take images from, separated by ";"; a relative one lies in the rip folder.
+    ''' </summary>
+    Public ImagesAltFolders As String = ""
+    Public ImagesSearchOption As IO.SearchOption = IO.SearchOption.TopDirectoryOnly
+    Public MoveVideo As Boolean = False
+    Public VideoFolder As String = "Video"
+    Public VideoAltFolders As String = ""
+    Public VideoSearchOption As IO.SearchOption = IO.SearchOption.TopDirectoryOnly
+    Public VideoFormats As String = "avi;mkv;mp4;mpg;vob"
 End Class
 
 ''' <summary>

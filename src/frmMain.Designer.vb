@@ -34,6 +34,21 @@ Partial Class frmMain
         Me.tsmiImportFromText = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOptions = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAlwaysOnTop = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiCorrect = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiFolderMask = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiCUEMask = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiTrackMask = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiFileExtension = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiExtAsIt = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiExtWav = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiExtCorrect = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiEncodingIn = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiEncodingOut = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiReplaceIllegal = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiReplaceNoANSI = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiTransliterate = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiImages = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiVideo = New System.Windows.Forms.ToolStripMenuItem
         Me.scMain = New System.Windows.Forms.SplitContainer
         Me.tvFolders = New System.Windows.Forms.TreeView
         Me.scRight = New System.Windows.Forms.SplitContainer
@@ -82,7 +97,7 @@ Partial Class frmMain
         '
         'tsmiFile
         '
-        Me.tsmiFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiOpenCUE, Me.tsmiOpenFolder, Me.tsmiOpenLOG, Me.tsmiExit})
+        Me.tsmiFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiOpenCUE, Me.tsmiOpenFolder, Me.tsmiOpenLOG, Me.tsmiCorrect, Me.tsmiExit})
         Me.tsmiFile.Name = "tsmiFile"
         Me.tsmiFile.Text = "&File"
         '
@@ -130,9 +145,86 @@ Partial Class frmMain
         '
         'tsmiOptions
         '
-        Me.tsmiOptions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiAlwaysOnTop})
+        Me.tsmiOptions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFolderMask, Me.tsmiCUEMask, Me.tsmiTrackMask, Me.tsmiFileExtension, Me.tsmiEncodingIn, Me.tsmiEncodingOut, Me.tsmiReplaceIllegal, Me.tsmiReplaceNoANSI, Me.tsmiTransliterate, Me.tsmiImages, Me.tsmiVideo, Me.tsmiAlwaysOnTop})
         Me.tsmiOptions.Name = "tsmiOptions"
         Me.tsmiOptions.Text = "&Options"
+        '
+        'tsmiCorrect
+        '
+        Me.tsmiCorrect.Name = "tsmiCorrect"
+        Me.tsmiCorrect.Text = "&Correct"
+        '
+        'tsmiFolderMask
+        '
+        Me.tsmiFolderMask.Name = "tsmiFolderMask"
+        Me.tsmiFolderMask.Text = "&Folder Mask..."
+        '
+        'tsmiCUEMask
+        '
+        Me.tsmiCUEMask.Name = "tsmiCUEMask"
+        Me.tsmiCUEMask.Text = "C&UE Mask..."
+        '
+        'tsmiTrackMask
+        '
+        Me.tsmiTrackMask.Name = "tsmiTrackMask"
+        Me.tsmiTrackMask.Text = "T&rack Mask..."
+        '
+        'tsmiFileExtension
+        '
+        Me.tsmiFileExtension.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiExtAsIt, Me.tsmiExtWav, Me.tsmiExtCorrect})
+        Me.tsmiFileExtension.Name = "tsmiFileExtension"
+        Me.tsmiFileExtension.Text = "FILE &Extension"
+        '
+        'tsmiExtAsIt
+        '
+        Me.tsmiExtAsIt.Name = "tsmiExtAsIt"
+        Me.tsmiExtAsIt.Text = "As It Is"
+        '
+        'tsmiExtWav
+        '
+        Me.tsmiExtWav.Name = "tsmiExtWav"
+        Me.tsmiExtWav.Text = ".wav"
+        '
+        'tsmiExtCorrect
+        '
+        Me.tsmiExtCorrect.Name = "tsmiExtCorrect"
+        Me.tsmiExtCorrect.Text = "Real File's Extension"
+        '
+        'tsmiEncodingIn
+        '
+        Me.tsmiEncodingIn.Name = "tsmiEncodingIn"
+        Me.tsmiEncodingIn.Text = "Encoding &In"
+        '
+        'tsmiEncodingOut
+        '
+        Me.tsmiEncodingOut.Name = "tsmiEncodingOut"
+        Me.tsmiEncodingOut.Text = "Encoding &Out"
+        '
+        'tsmiReplaceIllegal
+        '
+        Me.tsmiReplaceIllegal.Name = "tsmiReplaceIllegal"
+        Me.tsmiReplaceIllegal.Text = "Replace &Illegal Characters..."
+        '
+        'tsmiReplaceNoANSI
+        '
+        Me.tsmiReplaceNoANSI.CheckOnClick = True
+        Me.tsmiReplaceNoANSI.Name = "tsmiReplaceNoANSI"
+        Me.tsmiReplaceNoANSI.Text = "Replace &Non-ANSI Symbols"
+        '
+        'tsmiTransliterate
+        '
+        Me.tsmiTransliterate.Name = "tsmiTransliterate"
+        Me.tsmiTransliterate.Text = "&Transliterate..."
+        '
+        'tsmiImages
+        '
+        Me.tsmiImages.Name = "tsmiImages"
+        Me.tsmiImages.Text = "Ima&ges..."
+        '
+        'tsmiVideo
+        '
+        Me.tsmiVideo.Name = "tsmiVideo"
+        Me.tsmiVideo.Text = "&Video..."
         '
         'tsmiAlwaysOnTop
         '
@@ -405,6 +497,21 @@ Partial Class frmMain
     Friend WithEvents tsmiImportFromText As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOptions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiCorrect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFolderMask As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiCUEMask As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiTrackMask As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFileExtension As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiExtAsIt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiExtWav As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiExtCorrect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiEncodingIn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiEncodingOut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiReplaceIllegal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiReplaceNoANSI As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiTransliterate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiImages As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiVideo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents scMain As System.Windows.Forms.SplitContainer
     Friend WithEvents tvFolders As System.Windows.Forms.TreeView
     Friend WithEvents scRight As System.Windows.Forms.SplitContainer

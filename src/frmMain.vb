@@ -17,6 +17,8 @@ Public Class frmMain
         If Props.View.Maximized Then Me.WindowState = FormWindowState.Maximized
         tvFolders.TreeViewNodeSorter = New NodeSorter
         LoadDrives()
+        BuildEncodingMenu(tsmiEncodingIn, Props.UserSet.EncodingIn)
+        BuildEncodingMenu(tsmiEncodingOut, Props.UserSet.EncodingOut)
     End Sub
 
     Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -199,87 +201,6 @@ Public Class frmMain
         Return line.Trim(" "c)
     End Function
 
-    ''' <summary>
-    ''' The FILE lines before the first TRACK: Files holds them first, then one per FILE element
-    ''' of the tracks.
-    ''' </summary>
-    Private Function HeaderFileCount() As Integer
-        Dim n As Integer = NEWCUE.Files.Count
-        For Each t As mCUE.CUETrack In NEWCUE.Tracks
-            For Each item As mCUE.CUEString In t.items
-                If item.Type = mCUE.ElType.File Then n -= 1
-            Next
-        Next
-        Return Math.Max(n, 0)
-    End Function
-
-    ''' <summary>
-    ''' A FILE line as it will be written: Files' dstFullLine once a correction set it, else the
-    ''' line as read.
-    ''' </summary>
-    Private Function FileLine(ByVal index As Integer, ByVal srcLine As String) As String
-        If index < NEWCUE.Files.Count AndAlso NEWCUE.Files(index).dstFullLine <> "" Then Return NEWCUE.Files(index).dstFullLine
-        Return srcLine.Trim(" "c)
-    End Function
-
-    Private Function Quoted(ByVal value As String) As String
-        Return """" & value & """"
-    End Function
-
-    ''' <summary>
-    ''' The CUE sheet text built from NEWCUE. Empty album fields and empty songwriters are left
-    ''' out.
-    ''' </summary>
-    Public Function GetCUEText() As String
-        Dim sb As New System.Text.StringBuilder
-        With NEWCUE.Title
-            If .Genre <> "" Then
-                If .Genre.Contains(" ") Then sb.AppendLine("REM GENRE " & Quoted(.Genre)) Else sb.AppendLine("REM GENRE " & .Genre)
-            End If
-            If .Year <> "" Then sb.AppendLine("REM DATE " & .Year)
-            If .DiscID <> "" Then sb.AppendLine("REM DISCID " & .DiscID)
-            If .Comment <> "" Then sb.AppendLine("REM COMMENT " & Quoted(.Comment))
-            If .Catalog <> "" Then sb.AppendLine("CATALOG " & .Catalog)
-            If .Performer <> "" Then sb.AppendLine("PERFORMER " & Quoted(.Performer))
-            If .Title <> "" Then sb.AppendLine("TITLE " & Quoted(.Title))
-            If .CDTEXTFILE.enable Then
-                If .CDTEXTFILE.dstFile <> "" Then sb.AppendLine("CDTEXTFILE " & Quoted(.CDTEXTFILE.dstFile)) Else sb.AppendLine("CDTEXTFILE " & Quoted(.CDTEXTFILE.srcFile))
-            End If
-            If .items IsNot Nothing Then
-                For Each item As mCUE.CUEString In .items
-                    sb.AppendLine(item.Value)
-                Next
-            End If
-        End With
-        Dim fileIndex As Integer = HeaderFileCount()
-        For i As Integer = 0 To fileIndex - 1
-            sb.AppendLine(FileLine(i, NEWCUE.Files(i).srcFullLine))
-        Next
-        For Each t As mCUE.CUETrack In NEWCUE.Tracks
-            For Each item As mCUE.CUEString In t.items
-                Select Case item.Type
-                    Case mCUE.ElType.Track : sb.AppendLine("  TRACK " & item.Value)
-                    Case mCUE.ElType.Title : sb.AppendLine("    TITLE " & Quoted(item.Value))
-                    Case mCUE.ElType.Performer : sb.AppendLine("    PERFORMER " & Quoted(item.Value))
-                    Case mCUE.ElType.SONGWRITER
-                        If item.Value <> "" Then sb.AppendLine("    SONGWRITER " & Quoted(item.Value))
-                    Case mCUE.ElType.ISRC : sb.AppendLine("    ISRC " & item.Value)
-                    Case mCUE.ElType.[REM] : sb.AppendLine("    REM " & item.Value)
-                    Case mCUE.ElType.FLAGS : sb.AppendLine("    FLAGS " & item.Value)
-                    Case mCUE.ElType.PREGAP : sb.AppendLine("    PREGAP " & item.Value)
-                    Case mCUE.ElType.INDEX00 : sb.AppendLine("    INDEX 00 " & item.Value)
-                    Case mCUE.ElType.INDEX01 : sb.AppendLine("    INDEX 01 " & item.Value)
-                    Case mCUE.ElType.POSTGAP : sb.AppendLine("    POSTGAP " & item.Value)
-                    Case mCUE.ElType.File
-                        sb.AppendLine(FileLine(fileIndex, item.Value))
-                        fileIndex += 1
-                    Case Else : sb.AppendLine(item.Value)
-                End Select
-            Next
-        Next
-        ' CUE sheets keep Windows line ends on every system.
-        Return sb.ToString.Replace(Environment.NewLine, vbCrLf)
-    End Function
 #End Region
 
 #Region "Edit"
@@ -384,17 +305,163 @@ Public Class frmMain
     End Sub
 #End Region
 
-#Region "Track tags"
+#Region "Correct"
     ''' <summary>
-    ''' The value of the first element of EType in track Num, or "" when it has none.
+    ''' Corrects the rip by the masks, reports every step, then shows the CUE it wrote.
     ''' </summary>
-    Private Function GetTag(ByVal Num As Integer, ByVal EType As mCUE.ElType) As String
-        For Each item As mCUE.CUEString In NEWCUE.Tracks(Num).items
-            If item.Type = EType Then Return item.Value
+    Private Sub tsmiCorrect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiCorrect.Click
+        Dim folder As String = NEWCUE.Summary.srcFullPath
+        Dim written As String = mCorrect.CorrectRip()
+        MsgBox(mCorrect.ReportText(), MsgBoxStyle.Information, myAppPref.AppName)
+        If written = "" Then Exit Sub
+        ' The folder's tree node takes the new name and loads its files again when expanded.
+        For Each node As TreeNode In tvFolders.Nodes.Find(folder, True)
+            node.Name = IO.Path.GetDirectoryName(written)
+            node.Text = IO.Path.GetFileName(node.Name)
+            node.Collapse()
+            node.Nodes.Clear()
+            node.Nodes.Add("")
         Next
-        Return ""
-    End Function
+        If IO.File.Exists(written) Then OpenCUE(written)
+    End Sub
+#End Region
 
+#Region "Options"
+    ''' <summary>
+    ''' The getEncoding values 0 to 6, in order.
+    ''' </summary>
+    Private EncodingNames As String() = {"Default (ANSI)", "UTF-8", "UTF-8 Without BOM", "Windows-1251", "Windows-1252", "ISO-8859-1", "KOI8-R"}
+
+    Private Sub BuildEncodingMenu(ByVal menu As ToolStripMenuItem, ByVal selected As Integer)
+        menu.DropDownItems.Clear()
+        For i As Integer = 0 To EncodingNames.Length - 1
+            Dim item As New ToolStripMenuItem(EncodingNames(i))
+            item.Tag = i
+            item.Checked = (i = selected)
+            AddHandler item.Click, AddressOf EncodingItem_Click
+            menu.DropDownItems.Add(item)
+        Next
+    End Sub
+
+    Private Sub EncodingItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim item As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+        If item.OwnerItem Is tsmiEncodingIn Then Props.UserSet.EncodingIn = CInt(item.Tag) Else Props.UserSet.EncodingOut = CInt(item.Tag)
+        For Each other As ToolStripMenuItem In CType(item.OwnerItem, ToolStripMenuItem).DropDownItems
+            other.Checked = other Is item
+        Next
+    End Sub
+
+    Private Sub tsmiOptions_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiOptions.DropDownOpening
+        tsmiExtAsIt.Checked = Props.UserSet.ExtType = mCUE.sExtType.asIt
+        tsmiExtWav.Checked = Props.UserSet.ExtType = mCUE.sExtType.wav
+        tsmiExtCorrect.Checked = Props.UserSet.ExtType = mCUE.sExtType.correct
+        tsmiReplaceNoANSI.Checked = Props.UserSet.ReplaceNoANSISymbols
+    End Sub
+
+    Private Sub tsmiExt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiExtAsIt.Click, tsmiExtWav.Click, tsmiExtCorrect.Click
+        If sender Is tsmiExtAsIt Then
+            Props.UserSet.ExtType = mCUE.sExtType.asIt
+        ElseIf sender Is tsmiExtWav Then
+            Props.UserSet.ExtType = mCUE.sExtType.wav
+        Else
+            Props.UserSet.ExtType = mCUE.sExtType.correct
+        End If
+    End Sub
+
+    Private Sub tsmiReplaceNoANSI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiReplaceNoANSI.Click
+        Props.UserSet.ReplaceNoANSISymbols = tsmiReplaceNoANSI.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmMaskEditor in export mode on a mask and its saved list; the track fields only for
+    ''' the track mask. OK stores both.
+    ''' </summary>
+    Private Sub EditMask(ByRef list As String(), ByRef mask As String, ByVal isTrack As Boolean)
+        Dim rm As New frmMaskEditor()
+        If list IsNot Nothing Then
+            For Each item As String In list
+                rm.dgwSavedMasks.Rows.Add(New String() {item})
+            Next
+        End If
+        rm.tbMask.Text = mask
+        For Each b As Button In New Button() {rm.btracktitle, rm.bTrackperformer, rm.bSongwriter, rm.bFile, rm.bN, rm.bNN, rm.bNNN}
+            b.Enabled = isTrack
+        Next
+        If rm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            list = rm.dgwSavedMasks.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("mask").Value)).ToArray()
+            mask = rm.tbMask.Text
+        End If
+        rm.Dispose()
+    End Sub
+
+    Private Sub tsmiFolderMask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiFolderMask.Click
+        EditMask(Props.UserSet.FolderMasks, Props.UserSet.FolderMask, False)
+    End Sub
+
+    Private Sub tsmiCUEMask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiCUEMask.Click
+        EditMask(Props.UserSet.CUEMasks, Props.UserSet.CUEMask, False)
+    End Sub
+
+    Private Sub tsmiTrackMask_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiTrackMask.Click
+        EditMask(Props.UserSet.TrackMasks, Props.UserSet.TrackMask, True)
+    End Sub
+
+    Private Sub tsmiReplaceIllegal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiReplaceIllegal.Click
+        Dim f As New frmToolsReplaceIllegal
+        f.tbReplaceIllegal.Text = Props.UserSet.ReplaceSymbol
+        f.tbNoANSISymbols.Text = Props.UserSet.ReplaceNoANSISymbol
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Props.UserSet.ReplaceSymbol = f.tbReplaceIllegal.Text
+            Props.UserSet.ReplaceNoANSISymbol = f.tbNoANSISymbols.Text
+        End If
+        f.Dispose()
+    End Sub
+
+    Private Sub tsmiTransliterate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiTransliterate.Click
+        Dim f As New frmTransliterate
+        f.cbTranslitirationNameOnly.Checked = Props.UserSet.Transliterate.NameOnly
+        f.cbTransliterateAll.Checked = Props.UserSet.Transliterate.All
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Props.UserSet.Transliterate.NameOnly = f.cbTranslitirationNameOnly.Checked
+            Props.UserSet.Transliterate.All = f.cbTransliterateAll.Checked
+        End If
+        f.Dispose()
+    End Sub
+
+    Private Sub tsmiImages_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiImages.Click
+        Dim f As New frmImages
+        f.cbMoveImages.Checked = Props.UserSet.MoveImages
+        f.tbImagesFolder.Text = Props.UserSet.ImagesFolder
+        f.tbDirsImagesFolder.Text = Props.UserSet.ImagesAltFolders
+        f.cbImagesSearchOption.Checked = Props.UserSet.ImagesSearchOption = IO.SearchOption.TopDirectoryOnly
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Props.UserSet.MoveImages = f.cbMoveImages.Checked
+            Props.UserSet.ImagesFolder = f.tbImagesFolder.Text
+            Props.UserSet.ImagesAltFolders = f.tbDirsImagesFolder.Text
+            Props.UserSet.ImagesSearchOption = If(f.cbImagesSearchOption.Checked, IO.SearchOption.TopDirectoryOnly, IO.SearchOption.AllDirectories)
+        End If
+        f.Dispose()
+    End Sub
+
+    Private Sub tsmiVideo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiVideo.Click
+        Dim f As New frmVideo
+        f.cbMoveVideo.Checked = Props.UserSet.MoveVideo
+        f.tbVideoFolder.Text = Props.UserSet.VideoFolder
+        f.tbDirsVideoFolder.Text = Props.UserSet.VideoAltFolders
+        f.cbVideoSearchOption.Checked = Props.UserSet.VideoSearchOption = IO.SearchOption.TopDirectoryOnly
+        f.tbVideoFormat.Text = Props.UserSet.VideoFormats
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Props.UserSet.MoveVideo = f.cbMoveVideo.Checked
+            Props.UserSet.VideoFolder = f.tbVideoFolder.Text
+            Props.UserSet.VideoAltFolders = f.tbDirsVideoFolder.Text
+            Props.UserSet.VideoSearchOption = If(f.cbVideoSearchOption.Checked, IO.SearchOption.TopDirectoryOnly, IO.SearchOption.AllDirectories)
+            Props.UserSet.VideoFormats = f.tbVideoFormat.Text
+        End If
+        f.Dispose()
+    End Sub
+#End Region
+
+#Region "Track tags"
     ''' <summary>
     ''' Writes Value into the first element of EType in track Num. A track without one gets it,
     ''' unless Value is empty:
