@@ -212,6 +212,14 @@ Public Class UserSet
     Public VideoAltFolders As String = ""
     Public VideoSearchOption As IO.SearchOption = IO.SearchOption.TopDirectoryOnly
     Public VideoFormats As String = "avi;mkv;mp4;mpg;vob"
+    ''' <summary>
+    ''' frmTags' options for writing tags into the audio files.
+    ''' </summary>
+    Public TagsEmbeddedCUE As Boolean = False
+    Public TagsEmbeddedLOG As Boolean = False
+    Public TagsAddCover As Boolean = False
+    Public TagsDeleteOld As Boolean = False
+    Public TagsAddAll As Boolean = False
 End Class
 
 ''' <summary>

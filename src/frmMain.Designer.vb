@@ -34,6 +34,11 @@ Partial Class frmMain
         Me.tsmiImportFromText = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOptions = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAlwaysOnTop = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiCover = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiSelectCover = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiCoverOptions = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiTools = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiWriteTags = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiCorrect = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiFolderMask = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiCUEMask = New System.Windows.Forms.ToolStripMenuItem
@@ -89,7 +94,7 @@ Partial Class frmMain
         '
         'msMain
         '
-        Me.msMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFile, Me.tsmiEdit, Me.tsmiOptions})
+        Me.msMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFile, Me.tsmiEdit, Me.tsmiOptions, Me.tsmiCover, Me.tsmiTools})
         Me.msMain.Location = New System.Drawing.Point(0, 0)
         Me.msMain.Name = "msMain"
         Me.msMain.Size = New System.Drawing.Size(884, 24)
@@ -225,6 +230,33 @@ Partial Class frmMain
         '
         Me.tsmiVideo.Name = "tsmiVideo"
         Me.tsmiVideo.Text = "&Video..."
+        '
+        'tsmiCover
+        '
+        Me.tsmiCover.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiSelectCover, Me.tsmiCoverOptions})
+        Me.tsmiCover.Name = "tsmiCover"
+        Me.tsmiCover.Text = "&Cover"
+        '
+        'tsmiSelectCover
+        '
+        Me.tsmiSelectCover.Name = "tsmiSelectCover"
+        Me.tsmiSelectCover.Text = "&Select Cover..."
+        '
+        'tsmiCoverOptions
+        '
+        Me.tsmiCoverOptions.Name = "tsmiCoverOptions"
+        Me.tsmiCoverOptions.Text = "Cover &Options..."
+        '
+        'tsmiTools
+        '
+        Me.tsmiTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiWriteTags})
+        Me.tsmiTools.Name = "tsmiTools"
+        Me.tsmiTools.Text = "&Tools"
+        '
+        'tsmiWriteTags
+        '
+        Me.tsmiWriteTags.Name = "tsmiWriteTags"
+        Me.tsmiWriteTags.Text = "Write &Tags..."
         '
         'tsmiAlwaysOnTop
         '
@@ -497,6 +529,11 @@ Partial Class frmMain
     Friend WithEvents tsmiImportFromText As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOptions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiCover As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSelectCover As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiCoverOptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiTools As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiWriteTags As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiCorrect As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiFolderMask As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiCUEMask As System.Windows.Forms.ToolStripMenuItem

@@ -461,6 +461,43 @@ Public Class frmMain
     End Sub
 #End Region
 
+#Region "Cover and tags"
+    ''' <summary>
+    ''' Lists the rip's images and embedded pictures; OK creates the cover from the one chosen.
+    ''' </summary>
+    Private Sub tsmiSelectCover_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSelectCover.Click
+        Dim f As New frmSelectCover
+        mTags.ListCovers(f)
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then mTags.CreateCoverFile(f)
+        f.Dispose()
+    End Sub
+
+    Private Sub tsmiCoverOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiCoverOptions.Click
+        CoverForm()
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmTags with the stored options; OK stores them and writes the tags.
+    ''' </summary>
+    Private Sub tsmiWriteTags_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiWriteTags.Click
+        Dim f As New frmTags
+        f.cbEmbeddedCUE.Checked = Props.UserSet.TagsEmbeddedCUE
+        f.cbAddEmbeddedLOG.Checked = Props.UserSet.TagsEmbeddedLOG
+        f.cbAddCover.Checked = Props.UserSet.TagsAddCover
+        f.cbDeleteOldTags.Checked = Props.UserSet.TagsDeleteOld
+        f.cbAddNewTags.Checked = Props.UserSet.TagsAddAll
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Props.UserSet.TagsEmbeddedCUE = f.cbEmbeddedCUE.Checked
+            Props.UserSet.TagsEmbeddedLOG = f.cbAddEmbeddedLOG.Checked
+            Props.UserSet.TagsAddCover = f.cbAddCover.Checked
+            Props.UserSet.TagsDeleteOld = f.cbDeleteOldTags.Checked
+            Props.UserSet.TagsAddAll = f.cbAddNewTags.Checked
+            MsgBox("Tags written to " & mTags.WriteTags() & " file(s)", MsgBoxStyle.Information, myAppPref.AppName)
+        End If
+        f.Dispose()
+    End Sub
+#End Region
+
 #Region "Track tags"
     ''' <summary>
     ''' Writes Value into the first element of EType in track Num. A track without one gets it,

@@ -143,6 +143,8 @@ Public Class frmSelectCover
     ''' the value used as SrcName.
     ''' </summary>
     Private Sub dgwSelectCover_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgwSelectCover.SelectionChanged
+        ' Mono raises this also while the old row is deselected and none is selected yet.
+        If dgwSelectCover.SelectedRows.Count = 0 Then Exit Sub
         SrcName = CStr(dgwSelectCover.SelectedRows(0).Cells("FullName").Value)
         ShowImage()
     End Sub

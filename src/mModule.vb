@@ -75,3 +75,17 @@ Public Class MyProps
         End Using
     End Sub
 End Class
+
+Public Module mExplore
+    ''' <summary>
+    ''' Opens a file or folder with the desktop's opener (xdg-open where there is no shell
+    ''' association, as under Mono on Linux).
+    ''' </summary>
+    Public Sub OpenExplore(ByVal path As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & path & """")
+        Else
+            Process.Start(path)
+        End If
+    End Sub
+End Module
