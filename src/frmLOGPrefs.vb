@@ -166,6 +166,14 @@ Partial Public Class frmLOGPrefs
     End Sub
 
     ''' <summary>
+    ''' Puts the default LOGCorVal back into the dialog; OK then stores it.
+    ''' </summary>
+    Private Sub bDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        LogV = UserSet.DefaultLOGCorVal()
+        ChangeLanguage()
+    End Sub
+
+    ''' <summary>
     ''' bOK has DialogResult OK, so the form closes after this handler. Cancel writes nothing back.
     ''' </summary>
     Private Sub bOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bOK.Click

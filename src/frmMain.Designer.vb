@@ -34,6 +34,7 @@ Partial Class frmMain
         Me.tsmiImportFromText = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOptions = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAlwaysOnTop = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiCheckLOG = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiCover = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiSelectCover = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiCoverOptions = New System.Windows.Forms.ToolStripMenuItem
@@ -249,7 +250,7 @@ Partial Class frmMain
         '
         'tsmiTools
         '
-        Me.tsmiTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiWriteTags})
+        Me.tsmiTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiWriteTags, Me.tsmiCheckLOG})
         Me.tsmiTools.Name = "tsmiTools"
         Me.tsmiTools.Text = "&Tools"
         '
@@ -257,6 +258,11 @@ Partial Class frmMain
         '
         Me.tsmiWriteTags.Name = "tsmiWriteTags"
         Me.tsmiWriteTags.Text = "Write &Tags..."
+        '
+        'tsmiCheckLOG
+        '
+        Me.tsmiCheckLOG.Name = "tsmiCheckLOG"
+        Me.tsmiCheckLOG.Text = "Check &LOG Files..."
         '
         'tsmiAlwaysOnTop
         '
@@ -529,6 +535,7 @@ Partial Class frmMain
     Friend WithEvents tsmiImportFromText As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOptions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiCheckLOG As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiCover As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiSelectCover As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiCoverOptions As System.Windows.Forms.ToolStripMenuItem

@@ -498,6 +498,32 @@ Public Class frmMain
     End Sub
 #End Region
 
+#Region "Tools"
+    ''' <summary>
+    ''' The folder of the open sheet, else the folder selected in the tree; "" if neither.
+    ''' </summary>
+    Private Function RipFolder() As String
+        If NEWCUE.Summary.srcFullPath <> "" AndAlso IO.Directory.Exists(NEWCUE.Summary.srcFullPath) Then Return NEWCUE.Summary.srcFullPath
+        If tvFolders.SelectedNode IsNot Nothing AndAlso IO.Directory.Exists(tvFolders.SelectedNode.Name) Then Return tvFolders.SelectedNode.Name
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' Opens frmShowLOGFile with the rip folder's logs.
+    ''' </summary>
+    Private Sub tsmiCheckLOG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiCheckLOG.Click
+        Dim f As New frmShowLOGFile
+        Dim folder As String = RipFolder()
+        If folder <> "" Then
+            For Each log As String In IO.Directory.GetFiles(folder, "*.log").OrderBy(Function(x) x, StringComparer.OrdinalIgnoreCase)
+                f.dgwSelectSrcFile.Rows.Add(f.dgwSelectSrcFile.Rows.Count + 1, IO.Path.GetFileName(log), log, "")
+            Next
+        End If
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+#End Region
+
 #Region "Track tags"
     ''' <summary>
     ''' Writes Value into the first element of EType in track Num. A track without one gets it,

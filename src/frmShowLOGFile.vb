@@ -204,6 +204,8 @@ Public Class frmShowLOGFile
         frmMain.TopMost = Me.TopMost
     End Sub
     Private Sub dgwSelectSrcFile_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgwSelectSrcFile.SelectionChanged
+        ' Mono raises this also while the old row is deselected and none is selected yet.
+        If dgwSelectSrcFile.SelectedRows.Count = 0 Then Exit Sub
         ' The hidden cFullName column holds the file path for the row.
         Dim srcName As String = CStr(dgwSelectSrcFile.SelectedRows(0).Cells("cFullName").Value)
         Call ShowLOG(srcName)
@@ -1233,6 +1235,50 @@ Label1:
     Dim cps As New List(Of Integer)
     Private Sub tsmiInEncoding_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiInEncoding.DropDownOpening
         InitEncodingMenu(CreateEncodingMenuIn, False)
+    End Sub
+
+    ''' <summary>
+    ''' Check All Logs: reads every listed log in the menu's encoding, gives each row its status,
+    ''' counts the results in Stat and shows the counts in frmCheckLogResults.
+    ''' </summary>
+    Private Sub bTest_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Stat = New sEACStat(True)
+        For Each row As DataGridViewRow In dgwSelectSrcFile.Rows
+            Dim srcName As String = CStr(row.Cells("cFullName").Value)
+            Stat.Total += 1
+            If Not IO.File.Exists(srcName) Then
+                row.Cells("cStatus").Value = "No Found"
+                Stat.NoFind += 1
+                Continue For
+            End If
+            Select Case ReadLOGParameters(IO.File.ReadAllLines(srcName, getEncoding(Props.UserSet.EncodingLOG)), False).Code
+                Case eErrPar.Errors
+                    row.Cells("cStatus").Value = "Error"
+                    Stat.WereErrors += 1
+                Case eErrPar.Warnings
+                    row.Cells("cStatus").Value = "Warning"
+                    Stat.WereWarnings += 1
+                Case eErrPar.Blank
+                    row.Cells("cStatus").Value = "Blank File"
+                    Stat.Blank += 1
+                Case eErrPar.NoRead
+                    row.Cells("cStatus").Value = "No Read This LOG"
+                    Stat.NoRead += 1
+                Case Else
+                    row.Cells("cStatus").Value = "OK"
+                    Stat.OK += 1
+            End Select
+        Next
+        Dim f As New frmCheckLogResults
+        f.rtbStatistics.Text = "Total:            " & Stat.Total & vbCrLf & _
+                               "OK:               " & Stat.OK & vbCrLf & _
+                               "Were Errors:      " & Stat.WereErrors & vbCrLf & _
+                               "Were Warnings:    " & Stat.WereWarnings & vbCrLf & _
+                               "No Read This LOG: " & Stat.NoRead & vbCrLf & _
+                               "Blank Files:      " & Stat.Blank & vbCrLf & _
+                               "No Found:         " & Stat.NoFind
+        f.ShowDialog()
+        f.Dispose()
     End Sub
 
 #Region "Save LOG"

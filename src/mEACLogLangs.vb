@@ -79,8 +79,5 @@ Partial Module mEACLog
         XLDLOGLangs.InconsistencyInErrorSectors = "Inconsistency in error sectors"
         XLDLOGLangs.Tracks = "Track"
         XLDLOGLangs.AllTracks = "All Tracks"
-        XLDLOGLangs.Yes = "YES"
-        XLDLOGLangs.No = "NO"
-        XLDLOGLangs.OK = "OK"
     End Sub
 End Module

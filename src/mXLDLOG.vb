@@ -23,9 +23,12 @@ Public Module mXLDLOG
         Public InconsistencyInErrorSectors As String
         Public Tracks As String
         Public AllTracks As String
-        Public Yes As String
-        Public No As String
-        Public OK As String
+        ''' <summary>
+        ''' The answers are the same in every instance, since the Get functions run on the values.
+        ''' </summary>
+        Private Const Yes As String = "YES"
+        Private Const No As String = "NO"
+        Private Const OK As String = "OK"
 
         ''' <summary>
         ''' "YES" gives Yes, "NO" gives No, other text NoFound.
