@@ -34,6 +34,9 @@ Partial Class frmMain
         Me.tsmiImportFromText = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOptions = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAlwaysOnTop = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiAccurateRip = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiHash = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiCRC = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiCheckLOG = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiCover = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiSelectCover = New System.Windows.Forms.ToolStripMenuItem
@@ -250,7 +253,7 @@ Partial Class frmMain
         '
         'tsmiTools
         '
-        Me.tsmiTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiWriteTags, Me.tsmiCheckLOG})
+        Me.tsmiTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiWriteTags, Me.tsmiCheckLOG, Me.tsmiCRC, Me.tsmiHash, Me.tsmiAccurateRip})
         Me.tsmiTools.Name = "tsmiTools"
         Me.tsmiTools.Text = "&Tools"
         '
@@ -263,6 +266,21 @@ Partial Class frmMain
         '
         Me.tsmiCheckLOG.Name = "tsmiCheckLOG"
         Me.tsmiCheckLOG.Text = "Check &LOG Files..."
+        '
+        'tsmiCRC
+        '
+        Me.tsmiCRC.Name = "tsmiCRC"
+        Me.tsmiCRC.Text = "&CRC..."
+        '
+        'tsmiHash
+        '
+        Me.tsmiHash.Name = "tsmiHash"
+        Me.tsmiHash.Text = "&Hash..."
+        '
+        'tsmiAccurateRip
+        '
+        Me.tsmiAccurateRip.Name = "tsmiAccurateRip"
+        Me.tsmiAccurateRip.Text = "&AccurateRip..."
         '
         'tsmiAlwaysOnTop
         '
@@ -535,6 +553,9 @@ Partial Class frmMain
     Friend WithEvents tsmiImportFromText As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOptions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiAccurateRip As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiHash As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiCRC As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiCheckLOG As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiCover As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiSelectCover As System.Windows.Forms.ToolStripMenuItem

@@ -522,6 +522,66 @@ Public Class frmMain
         f.ShowDialog()
         f.Dispose()
     End Sub
+
+    Private Sub tsmiCRC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiCRC.Click
+        ofdOpen.Filter = "Audio files (*.wav;*.flac;*.ape;*.wv)|*.wav;*.flac;*.ape;*.wv|All files (*.*)|*.*"
+        ' The selected track's file is offered first.
+        ofdOpen.FileName = ""
+        If dgvMain.SelectedRows.Count > 0 AndAlso RipFolder() <> "" Then
+            ofdOpen.FileName = IO.Path.Combine(RipFolder(), CStr(dgvMain.SelectedRows(0).Cells("File").Value))
+        End If
+        If ofdOpen.ShowDialog() = Windows.Forms.DialogResult.OK Then ShowCRC(ofdOpen.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmCRCCalculator on an audio file; it decodes the file and shows its checksums.
+    ''' </summary>
+    Public Sub ShowCRC(ByVal FileName As String)
+        Dim f As New frmCRCCalculator
+        f.FileName = FileName
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    Private Sub tsmiHash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiHash.Click
+        ofdOpen.Filter = "All files (*.*)|*.*"
+        ofdOpen.FileName = ""
+        If ofdOpen.ShowDialog() = Windows.Forms.DialogResult.OK Then ShowHash(ofdOpen.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmHASH on any file: CRC32, MD5 and SHA-1. Its worker reports through vars.frmH.
+    ''' </summary>
+    Public Sub ShowHash(ByVal FileName As String)
+        Dim f As New frmHASH
+        vars.frmH = f
+        f.FileName = FileName
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Opens frmAR with the checksums of every audio file of the sheet, each computed as
+    ''' frmCRCCalculator computes it.
+    ''' </summary>
+    Private Sub tsmiAccurateRip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAccurateRip.Click
+        Dim sink As New frmCRCCalculator
+        sink.myDelegate = AddressOf sink.ShowCRCMsg
+        sink.myDelegatePB = AddressOf sink.ShowCRCPB
+        ' The decoders report to the calculator form, which needs a handle to be invoked.
+        Dim handle As IntPtr = sink.Handle
+        vars.pFrmCRCCalculator = sink
+        Dim summary As New System.Text.StringBuilder
+        For Each fileName As String In mTags.AudioFiles()
+            mdlCalculationCRC.CalculationCRCNow(fileName)
+            summary.Append(IO.Path.GetFileName(fileName) & vbCrLf & sink.rtbInfo.Text & vbCrLf & vbCrLf)
+        Next
+        sink.Dispose()
+        Dim f As New frmAR
+        f.tbARResume.Text = summary.ToString.Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf)
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
 #End Region
 
 #Region "Track tags"

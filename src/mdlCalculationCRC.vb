@@ -8,6 +8,14 @@ Module mdlCalculationCRC
     Private pThread As Threading.Thread
     Private flacDecoder As Flac.FlacReader
 
+    ''' <summary>
+    ''' Runs one calculation on the calling thread and returns when it is done; the result goes to
+    ''' vars.pFrmCRCCalculator like a threaded one's.
+    ''' </summary>
+    Public Sub CalculationCRCNow(ByVal FileName As String)
+        StartCalculationCRC(FileName)
+    End Sub
+
     Public Sub CalculationCRC(ByVal FileName As String)
         pThread = New Threading.Thread(AddressOf StartCalculationCRC)
         pThread.Priority = System.Threading.ThreadPriority.Highest

@@ -34,9 +34,8 @@ Public Class WavPackUtils
     <UnmanagedFunctionPointer(CallingConvention.Cdecl)> Friend Delegate Function WriteBytes(ByVal id As IntPtr, ByVal data As IntPtr, ByVal bcount As Integer) As Integer
 
     ''' <summary>
-    ''' libwavpack's WavpackStreamReader: the functions it reads the file through.
+    ''' The functions of libwavpack's WavpackStreamReader, in its order.
     ''' </summary>
-    <StructLayout(LayoutKind.Sequential)> _
     Friend Structure StreamReader
         Public read_bytes As ReadBytes
         Public get_pos As GetPos
@@ -93,10 +92,15 @@ Public Class WavPackUtils
         r.can_seek = Function(id) 1
         r.write_bytes = Function(id, data, bcount) 0
         ctx.Callbacks = r
-        ctx.Reader = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(StreamReader)))
-        Marshal.StructureToPtr(r, ctx.Reader, False)
+        ' The reader is a table of eight function pointers, written one by one.
+        Dim pointers As [Delegate]() = {r.read_bytes, r.get_pos, r.set_pos_abs, r.set_pos_rel, r.push_back_byte, r.get_length, r.can_seek, r.write_bytes}
+        ctx.Reader = Marshal.AllocHGlobal(IntPtr.Size * pointers.Length)
+        For i As Integer = 0 To pointers.Length - 1
+            Marshal.WriteIntPtr(ctx.Reader, i * IntPtr.Size, Marshal.GetFunctionPointerForDelegate(pointers(i)))
+        Next
         Dim err(80) As Byte
-        ctx.Handle = WavpackOpenFileInputEx(ctx.Reader, IntPtr.Zero, IntPtr.Zero, err, 0, 0)
+        ' libwavpack needs a stream id that is not null; the callbacks do not use it.
+        ctx.Handle = WavpackOpenFileInputEx(ctx.Reader, ctx.Reader, IntPtr.Zero, err, 0, 0)
         Return ctx
     End Function
 

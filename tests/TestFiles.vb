@@ -69,6 +69,20 @@ Module TestFiles
     End Sub
 
     ''' <summary>
+    ''' Runs action on the UI thread once done() holds, polling while a dialog runs.
+    ''' </summary>
+    Sub WhenDone(ByVal done As Func(Of Boolean), ByVal action As Action)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   If done() Then
+                                       timer.Stop()
+                                       action()
+                                   End If
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>
     ''' Opens a CUE of three tracks in the main window.
     ''' </summary>
     Function OpenThreeTracks() As frmMain

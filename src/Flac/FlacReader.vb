@@ -76,8 +76,8 @@ Class FlacReader
     Private Shared Function FLAC__stream_decoder_finish(ByVal context As IntPtr) As Boolean
     End Function
     <DllImport(Dll, EntryPoint:="FLAC__stream_decoder_delete")> _
-    Private Shared Function FLAC__stream_decoder_delete(ByVal context As IntPtr) As Boolean
-    End Function
+    Private Shared Sub FLAC__stream_decoder_delete(ByVal context As IntPtr)
+    End Sub
     <DllImport(Dll, EntryPoint:="FLAC__stream_decoder_init_file")> _
     Private Shared Function FLAC__stream_decoder_init_file(ByVal context As IntPtr, ByVal filename As String, ByVal write As WriteCallback, ByVal metadata As MetadataCallback, ByVal [error] As ErrorCallback, ByVal userData As IntPtr) As Integer
     End Function
@@ -281,8 +281,8 @@ Class FlacReader
             ' Finalize the output file
             Check(FLAC__stream_decoder_finish(context), "finalize stream decoder")
             ' Dispose of the instance
-            Check(FLAC__stream_decoder_delete(context), _
-             "dispose of stream decoder instance")
+            ' libFLAC's delete returns nothing, so there is no result to check.
+            FLAC__stream_decoder_delete(context)
             context = IntPtr.Zero
             ' The managed reader and stream are closed only when a decoder context exists.
             reader.Close()
