@@ -22,6 +22,11 @@ Public Class AppPref
     ''' </summary>
     Public ShowDialog As Boolean = False
     Public CheckUpdateURI As String = Setting("CheckUpdateURI")
+    ''' <summary>
+    ''' The CDDB server's cddb.cgi and the Discogs service's base address.
+    ''' </summary>
+    Public FreeDBURI As String = Setting("FreeDBURI")
+    Public DiscogsURI As String = Setting("DiscogsURI")
 
     Private Shared Function Setting(ByVal name As String) As String
         Dim value As String = System.Configuration.ConfigurationManager.AppSettings(name)

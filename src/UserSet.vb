@@ -220,6 +220,7 @@ Public Class UserSet
     Public TagsAddCover As Boolean = False
     Public TagsDeleteOld As Boolean = False
     Public TagsAddAll As Boolean = False
+    Public CheckUpdateInStart As Boolean = False
 End Class
 
 ''' <summary>

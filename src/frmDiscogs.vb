@@ -24,7 +24,7 @@ Partial Public Class frmDiscogs
         ' The leading "/" is kept, so "…/release/123" gives "/123" and the request goes to
         ' "…/release/123?f=xml…".
         release = release.Substring(release.LastIndexOf("/"))
-        Dim uri As String = "http://www.discogs.com/release" & release & "?f=xml&api_key=YOUR_API_KEY"
+        Dim uri As String = myAppPref.DiscogsURI & "/release" & release & "?f=xml&api_key=YOUR_API_KEY"
         Try
             pbPrimary.Image = Nothing
             pbSecondary.Image = Nothing
@@ -179,6 +179,8 @@ Partial Public Class frmDiscogs
         ' A new selection voids the fetched tracklist, so OK prompts again until it is fetched for
         ' this row.
         getQuery = False
+        ' Mono raises this also while the old row is deselected and none is selected yet.
+        If dgwSelectAlbum.SelectedRows.Count = 0 Then Exit Sub
         rtbSummary.Text = dgwSelectAlbum.SelectedRows(0).Cells("summary").Value
     End Sub
 

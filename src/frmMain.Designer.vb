@@ -34,6 +34,10 @@ Partial Class frmMain
         Me.tsmiImportFromText = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOptions = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAlwaysOnTop = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiUpdate = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiDiscogs = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiFreeDB = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiSearch = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAccurateRip = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiHash = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiCRC = New System.Windows.Forms.ToolStripMenuItem
@@ -98,7 +102,7 @@ Partial Class frmMain
         '
         'msMain
         '
-        Me.msMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFile, Me.tsmiEdit, Me.tsmiOptions, Me.tsmiCover, Me.tsmiTools})
+        Me.msMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFile, Me.tsmiEdit, Me.tsmiOptions, Me.tsmiCover, Me.tsmiTools, Me.tsmiSearch})
         Me.msMain.Location = New System.Drawing.Point(0, 0)
         Me.msMain.Name = "msMain"
         Me.msMain.Size = New System.Drawing.Size(884, 24)
@@ -154,7 +158,7 @@ Partial Class frmMain
         '
         'tsmiOptions
         '
-        Me.tsmiOptions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFolderMask, Me.tsmiCUEMask, Me.tsmiTrackMask, Me.tsmiFileExtension, Me.tsmiEncodingIn, Me.tsmiEncodingOut, Me.tsmiReplaceIllegal, Me.tsmiReplaceNoANSI, Me.tsmiTransliterate, Me.tsmiImages, Me.tsmiVideo, Me.tsmiAlwaysOnTop})
+        Me.tsmiOptions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFolderMask, Me.tsmiCUEMask, Me.tsmiTrackMask, Me.tsmiFileExtension, Me.tsmiEncodingIn, Me.tsmiEncodingOut, Me.tsmiReplaceIllegal, Me.tsmiReplaceNoANSI, Me.tsmiTransliterate, Me.tsmiImages, Me.tsmiVideo, Me.tsmiUpdate, Me.tsmiAlwaysOnTop})
         Me.tsmiOptions.Name = "tsmiOptions"
         Me.tsmiOptions.Text = "&Options"
         '
@@ -281,6 +285,27 @@ Partial Class frmMain
         '
         Me.tsmiAccurateRip.Name = "tsmiAccurateRip"
         Me.tsmiAccurateRip.Text = "&AccurateRip..."
+        '
+        'tsmiSearch
+        '
+        Me.tsmiSearch.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFreeDB, Me.tsmiDiscogs})
+        Me.tsmiSearch.Name = "tsmiSearch"
+        Me.tsmiSearch.Text = "&Search"
+        '
+        'tsmiFreeDB
+        '
+        Me.tsmiFreeDB.Name = "tsmiFreeDB"
+        Me.tsmiFreeDB.Text = "&FreeDB..."
+        '
+        'tsmiDiscogs
+        '
+        Me.tsmiDiscogs.Name = "tsmiDiscogs"
+        Me.tsmiDiscogs.Text = "&Discogs..."
+        '
+        'tsmiUpdate
+        '
+        Me.tsmiUpdate.Name = "tsmiUpdate"
+        Me.tsmiUpdate.Text = "&Update..."
         '
         'tsmiAlwaysOnTop
         '
@@ -553,6 +578,10 @@ Partial Class frmMain
     Friend WithEvents tsmiImportFromText As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOptions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiDiscogs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiFreeDB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSearch As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAccurateRip As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiHash As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiCRC As System.Windows.Forms.ToolStripMenuItem

@@ -8,6 +8,10 @@ Public Class frmMain
     ''' back.
     ''' </summary>
     Private isLoading As Boolean = False
+    ''' <summary>
+    ''' True while the sheet is the TOC of a log, whose sectors then give the disc id.
+    ''' </summary>
+    Private fromLOG As Boolean = False
 
 #Region "Start and exit"
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -19,6 +23,10 @@ Public Class frmMain
         LoadDrives()
         BuildEncodingMenu(tsmiEncodingIn, Props.UserSet.EncodingIn)
         BuildEncodingMenu(tsmiEncodingOut, Props.UserSet.EncodingOut)
+        If Props.UserSet.CheckUpdateInStart Then
+            myAppPref.ShowDialog = False
+            WEB.DownloadDataInBackground(myAppPref.CheckUpdateURI)
+        End If
     End Sub
 
     Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -123,6 +131,7 @@ Public Class frmMain
     ''' </summary>
     Public Sub OpenFolder(ByVal Folder As String)
         NEWCUE = New CUEer
+        fromLOG = False
         NEWCUE.VirtuelCUE(Folder, False)
         NEWCUE.ParsingCUEFILESstr()
         RefreshCUE(True)
@@ -136,6 +145,7 @@ Public Class frmMain
     Public Sub OpenLOG(ByVal FileName As String)
         If mEACLog.ReadLOG(FileName, True) Then
             NEWCUE = New CUEer
+            fromLOG = True
             NEWCUE.VirtuelCUE(FileName, True)
             NEWCUE.ParsingCUEFILESstr()
             RefreshCUE(True)
@@ -147,6 +157,7 @@ Public Class frmMain
     ''' </summary>
     Public Sub OpenCUE(ByVal FileName As String)
         NEWCUE = New CUEer
+        fromLOG = False
         NEWCUE.ReadCUEFromFile(FileName, Nothing)
         NEWCUE.ParsingCUEFILESstr()
         RefreshCUE(True)
@@ -580,6 +591,95 @@ Public Class frmMain
         Dim f As New frmAR
         f.tbARResume.Text = summary.ToString.Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf)
         f.ShowDialog()
+        f.Dispose()
+    End Sub
+#End Region
+
+#Region "Search and update"
+    ''' <summary>
+    ''' Asks the CDDB server for the sheet's disc id; one or several matches open frmFreeDB,
+    ''' whose OK fills the album and the track titles.
+    ''' </summary>
+    Private Sub tsmiFreeDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiFreeDB.Click
+        Dim query As String = mFreeDB.QueryString(fromLOG)
+        If query = "" Then
+            MsgBox("The sheet gives no TOC to look up", MsgBoxStyle.Information, myAppPref.AppName)
+            Exit Sub
+        End If
+        MyFreeDB.m_freedb.MainSite = myAppPref.FreeDBURI
+        Dim code As String
+        Try
+            code = MyFreeDB.m_freedb.Query(query, MyFreeDB.queryResult, MyFreeDB.coll)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, myAppPref.AppName)
+            Exit Sub
+        End Try
+        Dim results As New List(Of Freedb.QueryResult)
+        MyFreeDB.isSingleResult = (code = "200")
+        If code = "200" Then
+            results.Add(MyFreeDB.queryResult)
+        ElseIf code = "210" OrElse code = "211" Then
+            results.AddRange(MyFreeDB.coll)
+        Else
+            MsgBox(If(MyFreeDB.MSG(code) <> "", MyFreeDB.MSG(code), "CDDB answer " & code), MsgBoxStyle.Information, myAppPref.AppName)
+            Exit Sub
+        End If
+        Dim f As New frmFreeDB
+        For Each r As Freedb.QueryResult In results
+            f.dgwSelectAlbum.Rows.Add(f.dgwSelectAlbum.Rows.Count + 1, mFreeDB.ConvertISO(r.Artist), mFreeDB.ConvertISO(r.Title), r.Artist, r.Title)
+        Next
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim cd As Freedb.CDEntry = MyFreeDB.cd
+            NEWCUE.Title.Performer = mFreeDB.ConvertISO(cd.Artist)
+            NEWCUE.Title.Title = mFreeDB.ConvertISO(cd.Title)
+            If cd.Year <> "" Then NEWCUE.Title.Year = cd.Year
+            If cd.Genre <> "" Then NEWCUE.Title.Genre = mFreeDB.ConvertISO(cd.Genre)
+            For i As Integer = 0 To Math.Min(cd.Tracks.Count, NEWCUE.Tracks.Count) - 1
+                SetTag(i, mCUE.ElType.Title, mFreeDB.ConvertISO(cd.Tracks(i).Title))
+            Next
+            RefreshCUE(True)
+        End If
+        f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Searches the Discogs service for the album's performer and title; frmDiscogs' OK fills
+    ''' the track titles from the release's tracklist.
+    ''' </summary>
+    Private Sub tsmiDiscogs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiDiscogs.Click
+        Dim results As Xml.XmlNodeList
+        Try
+            Dim xml As New Xml.XmlDocument
+            Using client As New Net.WebClient()
+                client.Encoding = System.Text.Encoding.UTF8
+                xml.LoadXml(client.DownloadString(myAppPref.DiscogsURI & "/search?type=all&f=xml&q=" & Uri.EscapeDataString(NEWCUE.Title.Performer & " " & NEWCUE.Title.Title)))
+            End Using
+            results = xml.SelectNodes("resp/searchresults/result")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, myAppPref.AppName)
+            Exit Sub
+        End Try
+        If results.Count = 0 Then
+            MsgBox("No match found", MsgBoxStyle.Information, myAppPref.AppName)
+            Exit Sub
+        End If
+        Dim f As New frmDiscogs
+        For Each r As Xml.XmlNode In results
+            f.dgwSelectAlbum.Rows.Add(f.dgwSelectAlbum.Rows.Count + 1, r("title").InnerText, r("uri").InnerText, r("summary").InnerText)
+        Next
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK AndAlso f.trackList IsNot Nothing Then
+            For i As Integer = 0 To Math.Min(f.trackList.Count, NEWCUE.Tracks.Count) - 1
+                SetTag(i, mCUE.ElType.Title, f.trackList(i))
+            Next
+            RefreshCUE(True)
+        End If
+        f.Dispose()
+    End Sub
+
+    Private Sub tsmiUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiUpdate.Click
+        Dim f As New frmUpdate
+        f.cbCheckUpdateInStart.Checked = Props.UserSet.CheckUpdateInStart
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then Props.UserSet.CheckUpdateInStart = f.cbCheckUpdateInStart.Checked
         f.Dispose()
     End Sub
 #End Region

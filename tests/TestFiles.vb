@@ -29,10 +29,14 @@ Module TestFiles
     End Function
 
     ''' <summary>
-    ''' Runs action while closing every message box it opens; returns the texts they showed.
+    ''' Runs action while closing every message box it opens; returns the texts they showed, which
+    ''' Shown also holds while the action runs.
     ''' </summary>
+    Public Shown As New List(Of String)
+
     Function AnswerMessageBoxes(ByVal action As Action) As List(Of String)
-        Dim texts As New List(Of String)
+        Dim texts As List(Of String) = Shown
+        texts.Clear()
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
