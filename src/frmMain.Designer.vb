@@ -34,6 +34,12 @@ Partial Class frmMain
         Me.tsmiImportFromText = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiOptions = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiAlwaysOnTop = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiAbout = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiStatistics = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiHelp = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiOrganizeBookmarks = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiAddBookmark = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiBookmarks = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiUpdate = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiDiscogs = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiFreeDB = New System.Windows.Forms.ToolStripMenuItem
@@ -102,7 +108,7 @@ Partial Class frmMain
         '
         'msMain
         '
-        Me.msMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFile, Me.tsmiEdit, Me.tsmiOptions, Me.tsmiCover, Me.tsmiTools, Me.tsmiSearch})
+        Me.msMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiFile, Me.tsmiEdit, Me.tsmiOptions, Me.tsmiCover, Me.tsmiTools, Me.tsmiSearch, Me.tsmiBookmarks, Me.tsmiHelp})
         Me.msMain.Location = New System.Drawing.Point(0, 0)
         Me.msMain.Name = "msMain"
         Me.msMain.Size = New System.Drawing.Size(884, 24)
@@ -306,6 +312,38 @@ Partial Class frmMain
         '
         Me.tsmiUpdate.Name = "tsmiUpdate"
         Me.tsmiUpdate.Text = "&Update..."
+        '
+        'tsmiBookmarks
+        '
+        Me.tsmiBookmarks.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiAddBookmark, Me.tsmiOrganizeBookmarks})
+        Me.tsmiBookmarks.Name = "tsmiBookmarks"
+        Me.tsmiBookmarks.Text = "&Bookmarks"
+        '
+        'tsmiAddBookmark
+        '
+        Me.tsmiAddBookmark.Name = "tsmiAddBookmark"
+        Me.tsmiAddBookmark.Text = "&Add Bookmark"
+        '
+        'tsmiOrganizeBookmarks
+        '
+        Me.tsmiOrganizeBookmarks.Name = "tsmiOrganizeBookmarks"
+        Me.tsmiOrganizeBookmarks.Text = "&Organize Bookmarks..."
+        '
+        'tsmiHelp
+        '
+        Me.tsmiHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiStatistics, Me.tsmiAbout})
+        Me.tsmiHelp.Name = "tsmiHelp"
+        Me.tsmiHelp.Text = "&Help"
+        '
+        'tsmiStatistics
+        '
+        Me.tsmiStatistics.Name = "tsmiStatistics"
+        Me.tsmiStatistics.Text = "&Statistics..."
+        '
+        'tsmiAbout
+        '
+        Me.tsmiAbout.Name = "tsmiAbout"
+        Me.tsmiAbout.Text = "&About..."
         '
         'tsmiAlwaysOnTop
         '
@@ -578,6 +616,12 @@ Partial Class frmMain
     Friend WithEvents tsmiImportFromText As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiOptions As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiStatistics As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiOrganizeBookmarks As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiAddBookmark As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiBookmarks As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiUpdate As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiDiscogs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmiFreeDB As System.Windows.Forms.ToolStripMenuItem

@@ -684,6 +684,86 @@ Public Class frmMain
     End Sub
 #End Region
 
+#Region "Bookmarks and help"
+    ''' <summary>
+    ''' Bookmarks the tree's current folder: the selected folder, or the folder of a selected file.
+    ''' </summary>
+    Private Sub tsmiAddBookmark_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAddBookmark.Click
+        Dim node As TreeNode = tvFolders.SelectedNode
+        If node Is Nothing Then Exit Sub
+        If CStr(node.Tag) = "file" Then node = node.Parent
+        Dim drive As TreeNode = node
+        While drive.Parent IsNot Nothing
+            drive = drive.Parent
+        End While
+        Dim b As UserSet.SBookmarks
+        b.Name = node.Text
+        b.startFirstNode = drive.Name
+        b.startLocation = node.Name
+        Props.UserSet.Bookmarks.Add(b)
+    End Sub
+
+    ''' <summary>
+    ''' The menu lists every bookmark after its two commands.
+    ''' </summary>
+    Private Sub tsmiBookmarks_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiBookmarks.DropDownOpening
+        While tsmiBookmarks.DropDownItems.Count > 2
+            tsmiBookmarks.DropDownItems.RemoveAt(2)
+        End While
+        If Props.UserSet.Bookmarks.Count > 0 Then tsmiBookmarks.DropDownItems.Add(New ToolStripSeparator)
+        For Each b As UserSet.SBookmarks In Props.UserSet.Bookmarks
+            Dim item As New ToolStripMenuItem(If(b.Name <> "", b.Name, IO.Path.GetFileName(b.startLocation)))
+            item.Tag = b
+            item.ToolTipText = b.startLocation
+            AddHandler item.Click, Sub(s, a) OpenBookmark(CType(CType(s, ToolStripMenuItem).Tag, UserSet.SBookmarks))
+            tsmiBookmarks.DropDownItems.Add(item)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Opens the tree from the bookmark's drive node down to its folder and selects it.
+    ''' </summary>
+    Public Sub OpenBookmark(ByVal b As UserSet.SBookmarks)
+        Dim found As TreeNode() = tvFolders.Nodes.Find(b.startFirstNode, False)
+        If found.Length = 0 OrElse Not b.startLocation.StartsWith(b.startFirstNode) Then Exit Sub
+        Dim node As TreeNode = found(0)
+        Dim path As String = b.startFirstNode
+        For Each part As String In b.startLocation.Substring(b.startFirstNode.Length).Split(New Char() {IO.Path.DirectorySeparatorChar}, StringSplitOptions.RemoveEmptyEntries)
+            node.Expand()
+            path = IO.Path.Combine(path, part)
+            Dim child As TreeNode() = node.Nodes.Find(path, False)
+            If child.Length = 0 Then Exit For
+            node = child(0)
+        Next
+        tvFolders.SelectedNode = node
+        node.EnsureVisible()
+    End Sub
+
+    Private Sub tsmiOrganizeBookmarks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiOrganizeBookmarks.Click
+        Dim f As New frmBookmarks
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' OK stores the counts the dialog shows, so Reset then OK zeroes them.
+    ''' </summary>
+    Private Sub tsmiStatistics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiStatistics.Click
+        Dim f As New frmStatistics
+        If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Props.UserSet.Statistics.StartupProgram = CInt(f.lStartupProgram.Text)
+            Props.UserSet.Statistics.EditedCUE = CInt(f.lEditedCUE.Text)
+        End If
+        f.Dispose()
+    End Sub
+
+    Private Sub tsmiAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAbout.Click
+        Dim f As New frmAbout
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+#End Region
+
 #Region "Track tags"
     ''' <summary>
     ''' Writes Value into the first element of EType in track Num. A track without one gets it,
