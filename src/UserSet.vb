@@ -224,12 +224,10 @@ Public Class UserSet
 End Class
 
 ''' <summary>
-''' The main window's place and size, saved beside UserSet.
+''' The main window's size, saved beside UserSet.
 ''' </summary>
 <Serializable()> _
 Public Class View
-    Public Left As Integer = -1
-    Public Top As Integer = -1
     Public Width As Integer = 900
     Public Height As Integer = 650
     Public Maximized As Boolean = False
