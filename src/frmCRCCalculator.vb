@@ -11,7 +11,11 @@ Public Class frmCRCCalculator
         Me.TopMost = frmMain.TopMost
     End Sub
 
-    Private Sub frmCRCReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    ''' <summary>
+    ''' Runs once the form is shown: under Mono a result written into rtbInfo while the form is
+    ''' still becoming visible breaks the RichTextBox's layout.
+    ''' </summary>
+    Private Sub frmCRCReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         pbCalcCRC.Visible = True
 
         ' Set before the calculation starts, since the display callbacks write through this
