@@ -34,11 +34,11 @@ Public Class frmAbout
     Private Sub linkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Определяем целевую страницу
         Dim target As String = CStr(e.Link.LinkData)
-        System.Diagnostics.Process.Start(target)
+        OpenExplore(target)
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Me.LinkLabel2.LinkVisited = True
-        System.Diagnostics.Process.Start("http://docs.example/manual")
+        OpenExplore("http://docs.example/manual")
     End Sub
 End Class

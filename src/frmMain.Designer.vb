@@ -171,7 +171,7 @@ Partial Class frmMain
         'tsmiCorrect
         '
         Me.tsmiCorrect.Name = "tsmiCorrect"
-        Me.tsmiCorrect.Text = "&Correct"
+        Me.tsmiCorrect.Text = "Co&rrect"
         '
         'tsmiFolderMask
         '
@@ -222,7 +222,7 @@ Partial Class frmMain
         'tsmiReplaceIllegal
         '
         Me.tsmiReplaceIllegal.Name = "tsmiReplaceIllegal"
-        Me.tsmiReplaceIllegal.Text = "Replace &Illegal Characters..."
+        Me.tsmiReplaceIllegal.Text = "Replace Illegal &Characters..."
         '
         'tsmiReplaceNoANSI
         '
@@ -311,7 +311,7 @@ Partial Class frmMain
         'tsmiUpdate
         '
         Me.tsmiUpdate.Name = "tsmiUpdate"
-        Me.tsmiUpdate.Text = "&Update..."
+        Me.tsmiUpdate.Text = "U&pdate..."
         '
         'tsmiBookmarks
         '
@@ -349,7 +349,7 @@ Partial Class frmMain
         '
         Me.tsmiAlwaysOnTop.CheckOnClick = True
         Me.tsmiAlwaysOnTop.Name = "tsmiAlwaysOnTop"
-        Me.tsmiAlwaysOnTop.Text = "Always On &Top"
+        Me.tsmiAlwaysOnTop.Text = "&Always On Top"
         '
         'scMain
         '

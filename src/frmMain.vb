@@ -199,6 +199,8 @@ Public Class frmMain
             Next
             isLoading = False
         End If
+        ' Mono's TextBox throws when its text is replaced under a multi-line selection.
+        tbCUE.Select(0, 0)
         tbCUE.Text = GetCUEText()
     End Sub
 

@@ -203,7 +203,8 @@ Public Class frmSelectCover
                 pbCover.Image = dstImg
             Else
                 ' The shading goes onto a copy so dstImg stays unmarked for the next crop choice.
-                tImg = dstImg.Clone
+                ' A 32-bit copy, since Graphics.FromImage refuses indexed (palette) images such as a GIF.
+                tImg = New Bitmap(dstImg)
                 Dim rect As Rectangle
                 Select Case crop
                     Case eCrop.left

@@ -213,6 +213,8 @@ Public Class frmShowLOGFile
     Private Sub ShowLOG(ByVal srcName As String)
         If IO.File.Exists(srcName) Then
             ' The file is read with the encoding chosen in the Encoding menu.
+            ' Mono's TextBox throws when its text is replaced under a multi-line selection.
+            rtbLOG.Select(0, 0)
             rtbLOG.Text = IO.File.ReadAllText(srcName, getEncoding(Props.UserSet.EncodingLOG))
             Dim LogRes As sErrPar = ReadLOGParameters(rtbLOG.Lines, True)
             If LogRes.Code = eErrPar.Errors Then
@@ -272,7 +274,7 @@ Public Class frmShowLOGFile
         lPercentageAgreeValue.Text = Model(i).PercentageAgree
     End Sub
     Private Sub pbARLogo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbARLogo.Click
-        Process.Start("http://www.accuraterip.com/driveoffsets.htm")
+        OpenExplore("http://www.accuraterip.com/driveoffsets.htm")
     End Sub
     Private Sub pbARLogo_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbARLogo.MouseHover
         pbARLogo.Cursor = Cursors.Hand

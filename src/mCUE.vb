@@ -552,7 +552,8 @@ Module mCUE
             ' When the ReplaceNoANSISymbols option is set, the system ANSI code page is used
             ' whatever EncodingOut says.
             If Props.UserSet.ReplaceNoANSISymbols Then
-                ToEncoding = Encoding.Default
+                ' The ANSI code page itself, since Encoding.Default is UTF-8 under Mono.
+                ToEncoding = Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage)
             Else
                 'ToNonUnicodeEncoding
                 If Props.UserSet.EncodingOut < 10 Then

@@ -164,12 +164,12 @@ Module mCorrect
     ''' </summary>
     Public Function CorrectRip() As String
         Report = New sReport
+        If NEWCUE.Tracks.Count = 0 OrElse NEWCUE.Files.Count = 0 OrElse Not Directory.Exists(NEWCUE.Summary.srcFullPath) Then Return ""
         Report.Track = New List(Of sFileReport)
         Report.Img.Code = FileReport.NoSelect
         Report.WavCUE.Code = FileReport.NoSelect
         MovedFiles.Clear()
         Dim us As UserSet = Props.UserSet
-        If NEWCUE.Tracks.Count = 0 OrElse NEWCUE.Files.Count = 0 OrElse Not Directory.Exists(NEWCUE.Summary.srcFullPath) Then Return ""
         Dim folder As String = NEWCUE.Summary.srcFullPath
         Dim cueName As String = CorrectName(FillMask(us.CUEMask, -1), us.ReplaceSymbol, False)
         NEWCUE.Summary.srcCUEFullName = If(Path.GetExtension(NEWCUE.Summary.srcFullName).ToLower = ".cue", NEWCUE.Summary.srcFullName, "")

@@ -105,20 +105,26 @@ Module mTags
     ''' </summary>
     Public Function WriteTags() As Integer
         Dim us As UserSet = Props.UserSet
-        Dim files As List(Of String) = AudioFiles()
         Dim isImage As Boolean = NEWCUE.Files.Count = 1
         Dim logName As String = ""
         Dim logs As String() = If(Directory.Exists(NEWCUE.Summary.srcFullPath), Directory.GetFiles(NEWCUE.Summary.srcFullPath, "*.log"), New String() {})
         If logs.Length > 0 Then logName = logs(0)
         Dim cover As String = CoverFile()
         Dim written As Integer = 0
-        For i As Integer = 0 To files.Count - 1
-            Using tf As TagLib.File = TagLib.File.Create(files(i))
+        ' File i holds track i, so a missing file is skipped without shifting the others.
+        For i As Integer = 0 To NEWCUE.Files.Count - 1
+            Dim fileName As String = RealFile(NEWCUE.Files(i))
+            If fileName = "" Then Continue For
+            If us.TagsDeleteOld Then
+                ' The old tags go whole, fields TagLib does not know included; reopened, the
+                ' file gets its format's empty tags.
+                Using old As TagLib.File = TagLib.File.Create(fileName)
+                    old.RemoveTags(TagLib.TagTypes.AllTags)
+                    old.Save()
+                End Using
+            End If
+            Using tf As TagLib.File = TagLib.File.Create(fileName)
                 Dim tag As TagLib.Tag = tf.Tag
-                If us.TagsDeleteOld Then
-                    tag.Clear()
-                    tag.Pictures = New TagLib.IPicture() {}
-                End If
                 With NEWCUE.Title
                     tag.Album = .Title
                     tag.AlbumArtists = New String() {.Performer}

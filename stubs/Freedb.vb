@@ -33,11 +33,9 @@ Namespace Global.Freedb
 
     Public Class Track
         Public Title As String = ""
-        Public ExtendedData As String = ""
     End Class
 
     Public Class CDEntry
-        Public Discid As String = ""
         Public Artist As String = ""
         Public Title As String = ""
         Public Year As String = ""
@@ -103,9 +101,7 @@ Namespace Global.Freedb
                 If line.StartsWith("#") OrElse line.IndexOf("="c) < 0 Then Continue For
                 Dim key As String = line.Substring(0, line.IndexOf("="c))
                 Dim value As String = line.Substring(key.Length + 1)
-                If key = "DISCID" Then
-                    cd.Discid = value
-                ElseIf key = "DTITLE" Then
+                If key = "DTITLE" Then
                     Dim slash As Integer = value.IndexOf(" / ")
                     If slash > -1 Then
                         cd.Artist &= value.Substring(0, slash)

@@ -116,6 +116,10 @@ Public Class CorrectTests
         us.WordsReplacements.Add(New UserSet.sReplacement With {.Active = False, .Before = "Song", .After = "X"})
         Assert.Equal("Song ft. Guest", mCUE.CorrectName("Song FEAT. Guest", us.ReplaceSymbol, False))
         us.WordsReplacements.Clear()
+        ' The option keeps what the system's ANSI code page holds, whatever the CUE's encoding.
+        us.ReplaceNoANSISymbols = True : us.EncodingOut = 1
+        Assert.Equal("Café ~ Snow", mCUE.CorrectName("Café ☃ Snow", us.ReplaceSymbol, False))
+        us.ReplaceNoANSISymbols = False : us.EncodingOut = 0
         us.ReplaceSymbol = "_" : us.ReplaceNoANSISymbol = "_"
     End Sub
 
@@ -136,6 +140,13 @@ Public Class CorrectTests
         Assert.Equal(mCUE.FolderReport.isOK, mCUE.RemoveFolder(Path.Combine(parent, "abba"), Path.Combine(parent, "ABBA")).Code)
         Assert.Equal({"ABBA", "other"}, Names(parent))
         Assert.Equal(mCUE.FolderReport.NoFind, mCUE.RemoveFolder(Path.Combine(parent, "gone"), Path.Combine(parent, "new")).Code)
+
+        ' A sheet whose folder is gone leaves nothing to correct.
+        Dim f As frmMain = MainForm()
+        Dim gone As String = MakeRip(TracksCUE, "x.cue", "1.wav")
+        f.OpenCUE(Path.Combine(gone, "x.cue"))
+        Directory.Delete(gone, True)
+        Assert.Contains("Nothing to correct", AnswerMessageBoxes(Sub() f.tsmiCorrect.PerformClick()).Single())
     End Sub
 
     <Fact>

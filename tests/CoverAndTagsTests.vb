@@ -28,7 +28,7 @@ Public Class CoverAndTagsTests
 
     ''' <summary>
     ''' A rip folder: an image CUE over a.flac, which holds a 200x100 embedded picture, plus a
-    ''' 1000x500 and a 300x300 image file.
+    ''' 1000x500 GIF (a palette image) and a 300x300 JPEG.
     ''' </summary>
     Private Function MakeRip() As String
         Dim folder As String = NewFolder()
@@ -37,7 +37,7 @@ Public Class CoverAndTagsTests
         File.Delete(wav)
         Dim pic As String = SaveImage(NewFolder(), "embedded.png", 200, 100, ImageFormat.Png)
         Run("metaflac", "--import-picture-from=""3||||" & pic & """ """ & Path.Combine(folder, "a.flac") & """")
-        SaveImage(folder, "scan.png", 1000, 500, ImageFormat.Png)
+        SaveImage(folder, "scan.gif", 1000, 500, ImageFormat.Gif)
         SaveImage(folder, "small.jpg", 300, 300, ImageFormat.Jpeg)
         WriteText(folder, "a.cue", "PERFORMER ""Band""" & vbLf & "TITLE ""Album""" & vbLf & "REM DATE 1999" & vbLf & "FILE ""a.flac"" WAVE" & vbLf & _
             "  TRACK 01 AUDIO" & vbLf & "    TITLE ""One""" & vbLf & "    INDEX 01 00:00:00" & vbLf)
@@ -58,7 +58,7 @@ Public Class CoverAndTagsTests
         Dim us As UserSet = mCUE.Props.UserSet
         us.CoverFormat = mImage.ePictureFormat.jpg : us.CoverPreview = False : us.RenamingCover = True
         OnDialog(Of frmSelectCover)(Sub(d)
-                                        Assert.Equal({"scan.png", "small.jpg", "a.flac (FrontCover)"}, d.dgwSelectCover.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Title").Value)).ToArray())
+                                        Assert.Equal({"scan.gif", "small.jpg", "a.flac (FrontCover)"}, d.dgwSelectCover.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Title").Value)).ToArray())
                                         d.dgwSelectCover.CurrentCell = d.dgwSelectCover.Rows(0).Cells(0)
                                         ' The auto crop keeps the right half of a 2:1 scan.
                                         Assert.Equal(500, vars.opCover.x1)
@@ -103,7 +103,7 @@ Public Class CoverAndTagsTests
         File.Copy(Path.Combine(rip, "small.jpg"), Path.Combine(rip, "folder.jpg"))
         mCUE.Props.UserSet.RenamingCover = True
         OnDialog(Of frmSelectCover)(Sub(d)
-                                        d.dgwSelectCover.CurrentCell = d.dgwSelectCover.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Title").Value) = "scan.png").Cells(0)
+                                        d.dgwSelectCover.CurrentCell = d.dgwSelectCover.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Title").Value) = "scan.gif").Cells(0)
                                         d.bOK.PerformClick()
                                     End Sub)
         f.tsmiSelectCover.PerformClick()
@@ -112,14 +112,22 @@ Public Class CoverAndTagsTests
     End Sub
 
     <Fact>
-    Sub WriteTags_WritesTheSheetIntoTheAudioFile()
+    Sub WriteTags_WritesEachTrackIntoItsOwnFile()
         Dim f As frmMain = MainForm()
-        Dim folder As String = MakeRip()
-        Using tf As TagLib.File = TagLib.File.Create(Path.Combine(folder, "a.flac"))
+        Dim folder As String = NewFolder()
+        For Each name As String In {"01", "03"}
+            Run("flac", "-s -f -o """ & Path.Combine(folder, name & ".flac") & """ """ & WriteWav(folder, name & ".wav", New Byte(44099) {}) & """")
+            File.Delete(Path.Combine(folder, name & ".wav"))
+        Next
+        Using tf As TagLib.File = TagLib.File.Create(Path.Combine(folder, "03.flac"))
             tf.Tag.Comment = "old comment"
+            CType(tf.GetTag(TagLib.TagTypes.Xiph), TagLib.Ogg.XiphComment).SetField("ENCODER", "oldenc")
             tf.Save()
         End Using
-        File.Copy(Path.Combine(folder, "small.jpg"), Path.Combine(folder, "folder.jpg"))
+        SaveImage(folder, "folder.jpg", 300, 300, ImageFormat.Jpeg)
+        ' Track 2's file is missing.
+        WriteText(folder, "a.cue", "PERFORMER ""Band""" & vbLf & "TITLE ""Album""" & vbLf & "REM DATE 1999" & vbLf & _
+            String.Concat({"One", "Two", "Three"}.Select(Function(t, i) "FILE ""0" & (i + 1) & ".flac"" WAVE" & vbLf & "  TRACK 0" & (i + 1) & " AUDIO" & vbLf & "    TITLE """ & t & """" & vbLf & "    INDEX 01 00:00:00" & vbLf)))
         f.OpenCUE(Path.Combine(folder, "a.cue"))
         OnDialog(Of frmTags)(Sub(d)
                                  d.cbDeleteOldTags.Checked = True
@@ -130,17 +138,22 @@ Public Class CoverAndTagsTests
                                  d.bOK.PerformClick()
                              End Sub)
         Dim shown = AnswerMessageBoxes(Sub() f.tsmiWriteTags.PerformClick())
-        Assert.Contains("Tags written to 1 file(s)", shown.Single())
+        Assert.Contains("Tags written to 2 file(s)", shown.Single())
         Assert.True(mCUE.Props.UserSet.TagsEmbeddedCUE)
-        Using tf As TagLib.File = TagLib.File.Create(Path.Combine(folder, "a.flac"))
-            Assert.Equal("Album", tf.Tag.Title)
+        Using tf As TagLib.File = TagLib.File.Create(Path.Combine(folder, "01.flac"))
+            Assert.Equal("One", tf.Tag.Title)
+        End Using
+        Using tf As TagLib.File = TagLib.File.Create(Path.Combine(folder, "03.flac"))
+            Assert.Equal("Three", tf.Tag.Title)
+            Assert.Equal(3UI, tf.Tag.Track)
             Assert.Equal("Album", tf.Tag.Album)
-            Assert.Equal({"Band"}, tf.Tag.Performers)
+            Assert.Equal({"Band"}, tf.Tag.AlbumArtists)
             Assert.Equal(1999UI, tf.Tag.Year)
             Assert.Null(tf.Tag.Comment)
             Assert.Equal({TagLib.PictureType.FrontCover}, tf.Tag.Pictures.Select(Function(p) p.Type).ToArray())
             Dim xiph = CType(tf.GetTag(TagLib.TagTypes.Xiph), TagLib.Ogg.XiphComment)
-            Assert.Contains("TITLE ""One""", xiph.GetFirstField("CUESHEET"))
+            Assert.Null(xiph.GetFirstField("ENCODER"))
+            Assert.Contains("TITLE ""Three""", xiph.GetFirstField("CUESHEET"))
         End Using
     End Sub
 End Class

@@ -42,6 +42,9 @@ Public Class LOGTests
                                         Assert.Contains("Suspicious position 0:02:20 (E)", d.tbErrPar.Text)
                                         Assert.Contains("Test CRC 11111111 (E)", d.tbErrPar.Text)
                                         Assert.Contains("Track quality 99.1 % (W)", d.tbErrPar.Text)
+                                        ' The log shown is selected whole, as when it is copied.
+                                        SelectAllScrolled(d.rtbLOG)
+                                        d.dgwSelectSrcFile.CurrentCell = d.dgwSelectSrcFile.Rows(2).Cells(1)
                                         OnDialog(Of frmCheckLogResults)(Sub(r)
                                                                             counts = r.rtbStatistics.Text
                                                                             r.bOK.PerformClick()

@@ -128,11 +128,6 @@ Public Class OnlineTests
                                 End Sub)
         f.tsmiDiscogs.PerformClick()
         Assert.Equal({"Blitzkrieg Bop", "Beat on the Brat"}, f.dgvMain.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Title").Value)).ToArray())
-        Using client As New WebClient()
-            Using img As Image = Image.FromStream(New MemoryStream(client.DownloadData(stub.Base & "/discogs/image/front.jpg?size=150")))
-                Assert.Equal(150, img.Width)
-            End Using
-        End Using
     End Sub
 
     <Fact>

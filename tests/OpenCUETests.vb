@@ -12,6 +12,9 @@ Public Class OpenCUETests
     Sub OpenCUE_ShowsEveryTrackAndTheCUEText()
         Dim f As frmMain = MainForm()
         Dim cue As String = WriteText(NewFolder(), "album.cue", TwoTracks)
+        ' A longer sheet shown before is selected whole, as when it is copied.
+        f.OpenCUE(WriteText(NewFolder(), "long.cue", "FILE ""a.wav"" WAVE" & vbLf & String.Concat(Enumerable.Range(1, 30).Select(Function(i) "  TRACK " & i & " AUDIO" & vbLf))))
+        SelectAllScrolled(f.tbCUE)
         f.OpenCUE(cue)
         Assert.Equal(2, f.dgvMain.Rows.Count)
         Assert.Equal("Highway to Hell", f.dgvMain.Rows(0).Cells("Title").Value)

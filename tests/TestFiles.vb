@@ -73,6 +73,18 @@ Module TestFiles
     End Sub
 
     ''' <summary>
+    ''' Scrolls a text box to its end and selects all of it, as Ctrl+A does.
+    ''' </summary>
+    Sub SelectAllScrolled(ByVal box As TextBoxBase)
+        box.Focus()
+        Application.DoEvents()
+        ' Mono keeps the vertical scroll bar in TextBoxBase's vscroll field.
+        Dim bar As ScrollBar = CType(GetType(TextBoxBase).GetField("vscroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box), ScrollBar)
+        bar.Value = bar.Maximum
+        box.SelectAll()
+    End Sub
+
+    ''' <summary>
     ''' Runs action on the UI thread once done() holds, polling while a dialog runs.
     ''' </summary>
     Sub WhenDone(ByVal done As Func(Of Boolean), ByVal action As Action)
