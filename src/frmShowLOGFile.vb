@@ -217,23 +217,25 @@ Public Class frmShowLOGFile
             rtbLOG.Select(0, 0)
             rtbLOG.Text = IO.File.ReadAllText(srcName, getEncoding(Props.UserSet.EncodingLOG))
             Dim LogRes As sErrPar = ReadLOGParameters(rtbLOG.Lines, True)
-            If LogRes.Code = eErrPar.Errors Then
-                dgwSelectSrcFile.SelectedRows(0).Cells("cStatus").Value = "Error"
-            ElseIf LogRes.Code = eErrPar.Warnings Then
-                dgwSelectSrcFile.SelectedRows(0).Cells("cStatus").Value = "Warning"
-            ElseIf LogRes.Code = eErrPar.Blank Then
-                dgwSelectSrcFile.SelectedRows(0).Cells("cStatus").Value = "Blank File"
-            ElseIf LogRes.Code = eErrPar.NoRead Then
-                dgwSelectSrcFile.SelectedRows(0).Cells("cStatus").Value = "No Read This LOG"
-            Else
-                dgwSelectSrcFile.SelectedRows(0).Cells("cStatus").Value = "OK"
-            End If
+            dgwSelectSrcFile.SelectedRows(0).Cells("cStatus").Value = StatusText(LogRes.Code)
             tbErrPar.Text = LogRes.message
         Else
             rtbLOG.Text = "No LOG File"
             dgwSelectSrcFile.SelectedRows(0).Cells("cStatus").Value = "No Found"
         End If
     End Sub
+    ''' <summary>
+    ''' The Status column's text for a log's check result.
+    ''' </summary>
+    Private Function StatusText(ByVal code As eErrPar) As String
+        Select Case code
+            Case eErrPar.Errors : Return "Error"
+            Case eErrPar.Warnings : Return "Warning"
+            Case eErrPar.Blank : Return "Blank File"
+            Case eErrPar.NoRead : Return "No Read This LOG"
+            Case Else : Return "OK"
+        End Select
+    End Function
     Private Sub selectColor(ByVal sInd As Integer, ByVal len As Integer, ByVal isChange As Boolean, ByVal isError As UserSet.eStatus)
         ' NoShow suppresses highlighting. Every status other than isError is drawn in the warning
         ' colour.
@@ -1253,22 +1255,14 @@ Label1:
                 Stat.NoFind += 1
                 Continue For
             End If
-            Select Case ReadLOGParameters(IO.File.ReadAllLines(srcName, getEncoding(Props.UserSet.EncodingLOG)), False).Code
-                Case eErrPar.Errors
-                    row.Cells("cStatus").Value = "Error"
-                    Stat.WereErrors += 1
-                Case eErrPar.Warnings
-                    row.Cells("cStatus").Value = "Warning"
-                    Stat.WereWarnings += 1
-                Case eErrPar.Blank
-                    row.Cells("cStatus").Value = "Blank File"
-                    Stat.Blank += 1
-                Case eErrPar.NoRead
-                    row.Cells("cStatus").Value = "No Read This LOG"
-                    Stat.NoRead += 1
-                Case Else
-                    row.Cells("cStatus").Value = "OK"
-                    Stat.OK += 1
+            Dim code As eErrPar = ReadLOGParameters(IO.File.ReadAllLines(srcName, getEncoding(Props.UserSet.EncodingLOG)), False).Code
+            row.Cells("cStatus").Value = StatusText(code)
+            Select Case code
+                Case eErrPar.Errors : Stat.WereErrors += 1
+                Case eErrPar.Warnings : Stat.WereWarnings += 1
+                Case eErrPar.Blank : Stat.Blank += 1
+                Case eErrPar.NoRead : Stat.NoRead += 1
+                Case Else : Stat.OK += 1
             End Select
         Next
         Dim f As New frmCheckLogResults
