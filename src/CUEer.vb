@@ -147,7 +147,8 @@ Class CUEer
             If j = 0 Then
                If mCUE.TOC(0).StartSector = 0 Then
                Else
-                  TRAC.Type = mCUE.ElType.INDEX00
+                  ' The track's file starts at INDEX 01, so the audio before it is a PREGAP.
+                  TRAC.Type = mCUE.ElType.PREGAP
                   TRAC.Value = FrameToTime(mCUE.TOC(0).StartSector)
                   Track.items.Add(TRAC)
                End If
@@ -408,7 +409,7 @@ Class CUEer
                If s.StartsWith("REM GENRE", Pref.comparison) Then
                   ' Substring offsets are the keyword lengths. DATE and DISCID trim only spaces,
                   ' so any quotes around their values are kept.
-                  Title.Genre = s.Substring(10).Trim(Pref.delimiter)
+                  Title.Genre = s.Substring(9).Trim(Pref.delimiter)
                ElseIf s.StartsWith("REM DATE", Pref.comparison) Then
                   Title.Year = s.Substring(8).Trim(" "c)
                ElseIf s.StartsWith("REM DISCID", Pref.comparison) Then

@@ -32,7 +32,7 @@ Partial Public Class frmDiscogs
             '/* * * * * METHOD WITH IMAGES * * *
             Dim httpReq As HttpWebRequest = DirectCast(WebRequest.Create(uri), HttpWebRequest)
 
-            httpReq.Headers.Add("Accept-Encoding", "gzip")
+            httpReq.AutomaticDecompression = DecompressionMethods.GZip
 
             Dim httpResp As HttpWebResponse = DirectCast(httpReq.GetResponse(), HttpWebResponse)
             Dim str As Stream = httpResp.GetResponseStream()
@@ -78,6 +78,7 @@ Partial Public Class frmDiscogs
 
         Catch ex As Exception
             rtbTrackList.Text = ""
+            isOK = False
         End Try
         ' This is set even when the fetch failed, so OnClosing tells "never fetched" from "fetched
         ' but failed" by isOK alone.

@@ -48,7 +48,13 @@ Public Class frmHASH
     End Sub
 
     Public Sub CalculationCRC()
-        CalcHASH(FileName)
+        ' A file that cannot be read is reported in the status line; nothing else catches on
+        ' this thread.
+        Try
+            CalcHASH(FileName)
+        Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            vars.frmH.Invoke(vars.frmH.myDelegateStatus, "Error: " & ex.Message)
+        End Try
     End Sub
 
     Public Sub ShowHASH(ByVal HASH As sHASH)

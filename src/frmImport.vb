@@ -376,8 +376,8 @@ Public Class frmImport
 
     ''' <summary>
     ''' Escapes every character that is neither a digit nor cased, so punctuation and spaces in a
-    ''' mask match literally. Letters and digits are copied as they are. Example: ". - " becomes
-    ''' "\.\ \-\ ".
+    ''' mask match literally. Letters and digits are copied as they are, and so is what needs no
+    ''' escape, such as "_" or an uncased letter. Example: ". - " becomes "\.\ -\ ".
     ''' </summary>
     Private Function RegexReplace(ByVal srcStr) As String
         ' меняет маску(srcStr) LN на реальную
@@ -385,7 +385,7 @@ Public Class frmImport
         For i As Integer = 0 To srcStr.Length - 1
             If Not Char.IsNumber(srcStr(i)) Then
                 If Char.ToLower(srcStr(i)) = Char.ToUpper(srcStr(i)) Then
-                    tmpStr &= "\" & srcStr(i)
+                    tmpStr &= Regex.Escape(srcStr(i))
                     Continue For
                 End If
             End If
@@ -416,6 +416,8 @@ Public Class frmImport
         str = Regex.Replace(str, "%trackperformer%", "(?<trackperformer>.*?)", RegexOptions.Multiline)
         str = Regex.Replace(str, "%songwriter%", "(?<songwriter>.*?)", RegexOptions.Multiline)
         str = Regex.Replace(str, "%d%", "(?<del>.*?)", RegexOptions.Multiline)
+        ' A mask with no placeholder yet is all literal text.
+        If str = cbMask.Text Then str = RegexReplace(str)
 
         ' Example: the mask "%NN%. %tracktitle%" ends up as "()(?<NN>.*?)(\.\
         ' )(?<tracktitle>.*?)()$".
@@ -443,8 +445,8 @@ Public Class frmImport
             reg.songwriter = ""
 
 
-            ' A group name absent from the mask yields an empty value. When several matches are
-            ' found, the fields of the last one are kept.
+            ' A group name absent from the mask yields an empty value. Only the first match counts:
+            ' it runs to the end of the line, and any later one is empty.
             m = Regex.Matches(stmp, str)
             For Each i As Match In m
                 ' Only spaces are trimmed; tabs stay.
@@ -452,6 +454,7 @@ Public Class frmImport
                 reg.title = i.Groups.Item("tracktitle").Value.Trim(New Char() {" "})
                 reg.performer = i.Groups.Item("trackperformer").Value.Trim(New Char() {" "})
                 reg.songwriter = i.Groups.Item("songwriter").Value.Trim(New Char() {" "})
+                Exit For
             Next
 
             NN = reg.NN

@@ -217,9 +217,7 @@ Partial Public Class frmLOGPrefs
                 If Props.UserSet.LOGCorVal.UtilizeAccurateStream = UserSet.eYesNo.Yes Then
                     If Props.UserSet.LOGCorVal.DefeatAudioCache = UserSet.eYesNo.Yes Then
                         Props.UserSet.LOGCorVal.ReadModeShort = UserSet.eReadMode.SecureWithC2AccurateStreamDisableCache
-                    End If
-                Else
-                    If Props.UserSet.LOGCorVal.DefeatAudioCache = UserSet.eYesNo.No Then
+                    ElseIf Props.UserSet.LOGCorVal.DefeatAudioCache = UserSet.eYesNo.No Then
                         Props.UserSet.LOGCorVal.ReadModeShort = UserSet.eReadMode.SecureWithC2AccurateStreamNODisableCache
                     End If
                 End If

@@ -56,7 +56,8 @@ Public Class frmMaskEditor
 
 	Private Sub dgwSavedMasks_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgwSavedMasks.CellDoubleClick
 		' MultiSelect is off and the grid has one column, so the first selected cell is the mask
-		' of the clicked row.
+		' of the clicked row. A double-click on the header (row -1) loads nothing.
+		If e.RowIndex < 0 Then Exit Sub
 		tbMask.Text = CStr(dgwSavedMasks.SelectedCells(0).Value)
 	End Sub
 

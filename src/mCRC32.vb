@@ -14,12 +14,12 @@ Public Class mCRC32
       Dim crc32Result As Integer = &HFFFFFFFF
       Dim count As Integer
       Dim i As Integer
-      Dim TotalCount As Integer = 0
+      Dim TotalCount As Long = 0
       Dim TmpCount As Integer
       Dim lookupIndex As Integer
       Dim buffer As Byte() = New Byte(BUFFER_SIZE) {}
       count = stream.Read(buffer, 0, BUFFER_SIZE)
-      Dim DataLenght As Integer = CInt(stream.Length)
+      Dim DataLenght As Long = stream.Length
       While count > 0
          For i = 0 To count - 1
             lookupIndex = (crc32Result And &HFF) Xor buffer(i)

@@ -191,8 +191,9 @@ Module mCUE
 
 #Region " Correct Punctuation Marks "
     Public Function CorrectPunctuationMarks(ByVal srcString As String) As String
+        ' A comma or period between digits, as in "2.0" or "1,000", is part of a number.
         Dim pattern As String = _
-        "([\W]+|)(,|\.|\?|!|\(|\)|\-|\+)([\W]+|)"
+        "([\W]+|)((?<!\d)[,.]|[,.](?!\d)|\?|!|\(|\)|\-|\+)([\W]+|)"
         Dim evaluator As MatchEvaluator = _
         New MatchEvaluator(AddressOf CapCorrectPunctuationMarks)
         Dim reg As Regex
@@ -255,10 +256,10 @@ Module mCUE
     Public Function RemoveFile(ByVal srcFileName As String, ByVal dstFileName As String) As sFileReport
         RemoveFile.Msg = ""
         ' Runs of backslashes, with any spaces just before them, collapse to one backslash, so "a
-        ' \\b" becomes "a\b". This keeps the case-insensitive name comparison below from failing
+        ' \\b" becomes "a\b"; a UNC path's leading "\\" stays. This keeps the case-insensitive name comparison below from failing
         ' on doubled separators.
-        srcFileName = Regex.Replace(srcFileName, "([ \\]+|)[\\]+( [ \\]+|)", "\")
-        dstFileName = Regex.Replace(dstFileName, "([ \\]+|)[\\]+( [ \\]+|)", "\")
+        srcFileName = Regex.Replace(srcFileName, "(?!^)([ \\]+|)[\\]+( [ \\]+|)", "\")
+        dstFileName = Regex.Replace(dstFileName, "(?!^)([ \\]+|)[\\]+( [ \\]+|)", "\")
         ' Names that are equal ignoring case point at the same file, so a case-only rename goes
         ' through AppPref.MoveFileEx instead of the move-and-exists check below.
         If srcFileName.ToLower = dstFileName.ToLower Then

@@ -33,25 +33,35 @@ Module mdlCalculationCRC
 
         beginTime = mdlTime.GetTime
 
-        Select Case AudioFormat
-            Case mdlAudioTypes.eAudioFormat.flac
-                flacDecoder = New Flac.FlacReader(FileName)
-                flacDecoder.Process()
-            Case mdlAudioTypes.eAudioFormat.APEv2
-                mdlAPE.CalcCRCAPE(FileName)
-            Case mdlAudioTypes.eAudioFormat.wavpack
-                mdlWavPack.CalcCRCWavPack(FileName)
-            Case mdlAudioTypes.eAudioFormat.wav
-                mdlWave.CalcCRCForWAV(FileName)
-            Case Else
+        Try
+            Select Case AudioFormat
+                Case mdlAudioTypes.eAudioFormat.flac
+                    flacDecoder = New Flac.FlacReader(FileName)
+                    flacDecoder.Process()
+                Case mdlAudioTypes.eAudioFormat.APEv2
+                    mdlAPE.CalcCRCAPE(FileName)
+                Case mdlAudioTypes.eAudioFormat.wavpack
+                    mdlWavPack.CalcCRCWavPack(FileName)
+                Case mdlAudioTypes.eAudioFormat.wav
+                    mdlWave.CalcCRCForWAV(FileName)
+                Case Else
 
-        End Select
+            End Select
+        Catch ex As Exception When Not TypeOf ex Is Threading.ThreadAbortException
+            ' A decoder that throws, as FlacReader does on a bad frame, ends the run with its
+            ' message; the decoder is still released below.
+            mdlCalcCRC.CRChaveError = True
+            mdlCalcCRC.CRCmsg &= "*** " & ex.Message & vbLf
+        End Try
 
         endTime = mdlTime.GetTime
 
         ' Invoke runs the form's delegate on its UI thread and waits for it to finish before the
-        ' decoder is released.
-        vars.pFrmCRCCalculator.Invoke(vars.pFrmCRCCalculator.myDelegate, String.Format("{0}Time elapsed: {1,1:f3} sec.", mdlCalcCRC.msgCRC & vbNewLine, mdlTime.GetElapsedTime(beginTime, endTime)))
+        ' decoder is released. A form that is gone takes no result.
+        Try
+            vars.pFrmCRCCalculator.Invoke(vars.pFrmCRCCalculator.myDelegate, String.Format("{0}Time elapsed: {1,1:f3} sec.", mdlCalcCRC.msgCRC & vbNewLine, mdlTime.GetElapsedTime(beginTime, endTime)))
+        Catch ex As InvalidOperationException
+        End Try
 
         DisposeALL()
     End Sub
@@ -71,7 +81,8 @@ Module mdlCalculationCRC
     Public Sub DisposeALL()
         Select Case AudioFormat
             Case mdlAudioTypes.eAudioFormat.flac
-                flacDecoder.Dispose()
+                ' Nothing when the file could not be opened.
+                If flacDecoder IsNot Nothing Then flacDecoder.Dispose()
             Case mdlAudioTypes.eAudioFormat.APEv2
                 mdlAPE.APEDecompress_Destroy()
             Case mdlAudioTypes.eAudioFormat.wavpack

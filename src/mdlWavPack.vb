@@ -5,6 +5,7 @@ Module mdlWavPack
     Private chBuffer As Byte()
 
     Public Sub DisposeCalcCRCForWV()
+        If fistream Is Nothing Then Exit Sub
         fistream.Close()
         fistream.Dispose()
     End Sub
@@ -25,6 +26,9 @@ Module mdlWavPack
             Dim instreamWAW As New System.IO.BinaryReader(stream)
             pWavePack = WavPackUtils.WavpackOpenFileInput(instreamWAW)
         Catch ex As System.IO.FileNotFoundException
+            CRChaveError = True
+            CRCmsg &= "*** cannot open file!" & vbLf
+            Exit Sub
         End Try
 
         Dim num_channels As Int32 = WavPackUtils.WavpackGetReducedChannels(pWavePack)
@@ -48,10 +52,10 @@ Module mdlWavPack
                     samples_unpacked = samples_unpacked * num_channels
                     chBuffer = format_samples(bytes_per_sample, Temp_buffer, samples_unpacked)
                 End If
-                ' The length is 4 bytes per per-channel sample, so 1024 values over 2 channels
-                ' give 2048 bytes. The final pass reaches here with 0 samples, so sampleCRC gets a
-                ' length of 0.
-                Call mdlCalcCRC.sampleCRC(chBuffer, 4 * samples_unpacked / num_channels)
+                ' The length is what format_samples filled, bytes_per_sample a value: 1024 16-bit
+                ' values give 2048 bytes. The final pass reaches here with 0 samples, so sampleCRC
+                ' gets a length of 0.
+                Call mdlCalcCRC.sampleCRC(chBuffer, bytes_per_sample * samples_unpacked)
 
                 CalcProcent = (total_unpacked_samples / total_samples) * 100
                 If CalcProcent > LastValue Then
@@ -67,17 +71,22 @@ Module mdlWavPack
             Loop
 
         Catch ex As Exception
+            CRChaveError = True
+            CRCmsg &= "*** cannot decode file: " & ex.Message & vbLf
         End Try
 
         If (WavPackUtils.WavpackGetNumSamples(pWavePack) <> -1) Then
             If (total_unpacked_samples <> WavPackUtils.WavpackGetNumSamples(pWavePack)) Then
+                CRChaveError = True
+                CRCmsg &= "*** incorrect number of samples!" & vbLf
             End If
         End If
 
         Dim num_errors As Int64 = WavPackUtils.WavpackGetNumErrors(pWavePack)
 
         If (num_errors > 0) Then
-
+            CRChaveError = True
+            CRCmsg &= "*** " & num_errors & " crc errors detected!" & vbLf
         End If
 
     End Sub

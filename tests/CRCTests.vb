@@ -73,9 +73,18 @@ Public Class CRCTests
         Dim expected As String = "CRC32: " & Crc32(data, Function(i) True) & vbLf & _
             "CRC32 without null samples: " & Crc32(data, Function(i) data(i) <> 0 OrElse data(i + 1) <> 0) & vbLf & _
             "AccurateRip CRC v1: " & ArCrc(data)
-        For Each name As String In {"a.wav", "b.flac", "c.wv"}
+        ' A FLAC stream whose STREAMINFO leaves the sample count unset (0) decodes all the same.
+        Dim flac As Byte() = File.ReadAllBytes(Path.Combine(folder, "b.flac"))
+        flac(21) = flac(21) And CByte(&HF0)
+        Array.Clear(flac, 22, 4)
+        File.WriteAllBytes(Path.Combine(folder, "d.flac"), flac)
+        For Each name As String In {"a.wav", "b.flac", "c.wv", "d.flac"}
             Assert.Contains(expected, CalculatorText(Path.Combine(folder, name)).Replace(vbCrLf, vbLf))
         Next
+        ' Mono WavPack: every byte of the decoded samples counts, no more.
+        File.WriteAllBytes(Path.Combine(folder, "mono.raw"), data)
+        CoverAndTagsTests.Run("wavpack", "-q -y --raw-pcm=44100,16,1 """ & Path.Combine(folder, "mono.raw") & """ -o """ & Path.Combine(folder, "mono.wv") & """")
+        Assert.Contains("CRC32: " & Crc32(data, Function(i) True) & vbLf, CalculatorText(Path.Combine(folder, "mono.wv")).Replace(vbCrLf, vbLf))
     End Sub
 
     <Fact>
@@ -88,6 +97,19 @@ Public Class CRCTests
         Assert.Contains("*** cannot read from input file!", CalculatorText(truncated))
         File.WriteAllText(Path.Combine(folder, "text.wav"), "RIFF but not a wave file at all, just words")
         Assert.Contains("*** non-WAVE format!", CalculatorText(Path.Combine(folder, "text.wav")))
+        Assert.Contains("*** cannot open file!", CalculatorText(Path.Combine(folder, "none.wv")))
+        ' A FLAC file that is missing, cut short or damaged gives its error and no CRC.
+        Dim flac As Byte() = File.ReadAllBytes(Path.Combine(MakeAudio(), "b.flac"))
+        File.WriteAllBytes(Path.Combine(folder, "short.flac"), flac.Take(flac.Length \ 2).ToArray())
+        For i As Integer = flac.Length \ 2 To flac.Length \ 2 + 99
+            flac(i) = CByte(flac(i) Xor &H5A)
+        Next
+        File.WriteAllBytes(Path.Combine(folder, "bad.flac"), flac)
+        For Each name As String In {"none.flac", "short.flac", "bad.flac"}
+            Dim text As String = CalculatorText(Path.Combine(folder, name))
+            Assert.Contains("***", text)
+            Assert.DoesNotContain("CRC32", text)
+        Next
         ' No APE encoder is served here: FLAC data under an .ape name still takes mdlAPE's path,
         ' which hands the file to ffmpeg.
         Dim audio As String = MakeAudio()
@@ -108,7 +130,42 @@ Public Class CRCTests
                              End Sub)
         MainForm().ShowHash(fileName)
         Assert.Equal({"414FA339", "9E107D9D372BB6826BD81D3542A419D6", "2FD4E1C67A2D28FCED849EE1BB76E7391B93EB12"}, result)
+
+        ' A file that cannot be read is reported, and the program goes on.
+        Dim status As String = ""
+        OnDialog(Of frmHASH)(Sub(d)
+                                 WhenDone(Function() d.tsslStatus.Text.StartsWith("Error"), Sub()
+                                                                                              status = d.tsslStatus.Text
+                                                                                              d.bOK.PerformClick()
+                                                                                          End Sub)
+                             End Sub)
+        MainForm().ShowHash(fileName & ".missing")
+        Assert.Contains("abc.txt.missing", status)
+
+        ' The CRC32 of a stream of 2 GB or more.
+        Using d As New frmHASH
+            Dim handle As IntPtr = d.Handle
+            d.myDelegate1 = AddressOf d.ShowCRC1
+            vars.frmH = d
+            Dim large As Stream = New LargeStream(File.ReadAllBytes(fileName))
+            Assert.Equal(&H414FA339, New mCRC32().GetCrc32(large))
+        End Using
     End Sub
+
+    ''' <summary>
+    ''' A few bytes that give their length as 3 GB.
+    ''' </summary>
+    Private Class LargeStream
+        Inherits MemoryStream
+        Public Sub New(ByVal data As Byte())
+            MyBase.New(data)
+        End Sub
+        Public Overrides ReadOnly Property Length As Long
+            Get
+                Return 3L << 30
+            End Get
+        End Property
+    End Class
 
     <Fact>
     Sub AccurateRip_SummarisesEveryTrackFile()

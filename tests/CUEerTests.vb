@@ -34,6 +34,8 @@ Public Class CUEerTests
         Assert.True(cue.Title.CDTEXTFILE.enable)
         Assert.Equal("a.cdt", cue.Title.CDTEXTFILE.srcFile)
         Assert.Equal("REM REPLAYGAIN 1", cue.Title.items.Single().Value)
+        ' A genre line with no value leaves the genre empty.
+        Assert.Equal("", Read("REM GENRE" & vbCrLf & "TITLE ""x""" & vbCrLf).Title.Genre)
     End Sub
 
     <Fact>

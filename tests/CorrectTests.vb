@@ -157,5 +157,19 @@ Public Class CorrectTests
         Assert.Equal("Band - 2001 - Album", mCorrect.FillMask("%performer% - %year% - %title%", -1))
         Assert.Equal("2-02-002 Two (Band) WAV", mCorrect.FillMask("%N%-%NN%-%NNN% %tracktitle% (%trackperformer%) %format%", 1))
         Assert.Equal(" ", mCorrect.FillMask("%NN% %tracktitle%", -1))
+
+        ' A double-click on the header (row -1) of an empty saved-masks list loads nothing.
+        Dim thrown As Exception = Nothing
+        OnDialog(Of frmMaskEditor)(Sub(d)
+                                       d.dgwSavedMasks.Rows.Clear()
+                                       Try
+                                           GetType(frmMaskEditor).GetMethod("dgwSavedMasks_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {d.dgwSavedMasks, New DataGridViewCellEventArgs(0, -1)})
+                                       Catch ex As Exception
+                                           thrown = ex
+                                       End Try
+                                       d.bCancel.PerformClick()
+                                   End Sub)
+        f.tsmiFolderMask.PerformClick()
+        Assert.Null(thrown)
     End Sub
 End Class

@@ -109,6 +109,18 @@ Public Class CoverAndTagsTests
         f.tsmiSelectCover.PerformClick()
         Assert.Equal(New Size(300, 300), SizeOf(Path.Combine(rip, "folder (1).jpg")))
         Assert.Equal(New Size(500, 500), SizeOf(Path.Combine(rip, "folder.jpg")))
+
+        ' Cover Options: a name erased and typed anew, a character the name rules replace included.
+        OnDialog(Of frmCover)(Sub(d)
+                                  d.tbCoverName.Text = ""
+                                  For Each typed As String In {"c", "over", "?", "s"}
+                                      d.tbCoverName.SelectedText = typed
+                                  Next
+                                  d.bOK.PerformClick()
+                              End Sub)
+        f.tsmiCoverOptions.PerformClick()
+        Assert.Equal(mCUE.CorrectName("cover?", mCUE.Props.UserSet.ReplaceSymbol, False) & "s", mCUE.Props.UserSet.CoverFileName)
+        mCUE.Props.UserSet.CoverFileName = "folder"
     End Sub
 
     <Fact>

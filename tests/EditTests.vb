@@ -69,6 +69,14 @@ Public Class EditTests
                                    d.rtbImport.Text = "01. Guest - First (Live)" & vbLf & "this line does not fit" & vbLf & "03. Band - Last"
                                    Assert.Equal({"01", "Guest", "First (Live)", ""}, d.dgvMain.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)).ToArray())
                                    Assert.Equal("", CStr(d.dgvMain.Rows(1).Cells("Title").Value))
+                                   ' A lone placeholder takes the whole line; "_" and "(" in a mask are plain text.
+                                   For Each c As String() In {New String() {"%tracktitle%", "01_Song (Live)"}, New String() {"%NN%_%tracktitle%", "Song (Live)"}, New String() {"Track (", ""}}
+                                       d.cbMask.Text = c(0)
+                                       d.rtbImport.Text = "01_Song (Live)"
+                                       Assert.Equal(c(1), CStr(d.dgvMain.Rows(0).Cells("Title").Value))
+                                   Next
+                                   d.cbMask.Text = "%NN%. %trackperformer% - %tracktitle%"
+                                   d.rtbImport.Text = "01. Guest - First (Live)" & vbLf & "this line does not fit" & vbLf & "03. Band - Last"
                                    d.bOK.PerformClick()
                                End Sub)
         f.tsmiImport.PerformClick()
@@ -97,6 +105,7 @@ Public Class EditTests
         Assert.Equal("Hello world" & vbLf & "Second line", mCUE.CasingText("hello WORLD" & vbLf & "second LINE", UserSet.TextCasing.Sentece))
         Assert.Equal("Don't Stop 12Abc", mCUE.CasingText("don't STOP 12abc", UserSet.TextCasing.Proper))
         Assert.Equal("Hello, world (live) rock-n-roll", mCUE.CorrectPunctuationMarks("  Hello ,world(live) rock - n - roll "))
+        Assert.Equal("Version 2.0, 1,000 copies. End", mCUE.CorrectPunctuationMarks("Version 2.0 ,1,000 copies.End"))
         Assert.Equal("«Hello» and «bye»", mCUE.quotes("''Hello'' and ''bye''", 0))
         Assert.Equal("''Hello''", mCUE.quotes("«Hello»", 1))
         Assert.Equal("«Hi»", mCUE.quotes("""Hi""", 2))

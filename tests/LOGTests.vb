@@ -103,6 +103,19 @@ Public Class LOGTests
         End Using
         Assert.Equal(UserSet.eYesNo.No, mCUE.Props.UserSet.LOGCorVal.DefeatAudioCache)
         Assert.Equal(UserSet.eReadMode.Burst, mCUE.Props.UserSet.LOGCorVal.ReadModeShort)
+        ' Secure with C2 and no cache defeat: accurate stream Yes names its combined mode, No has none.
+        For Each c As Object() In {New Object() {0, UserSet.eReadMode.SecureWithC2AccurateStreamNODisableCache}, New Object() {1, UserSet.eReadMode.Burst}}
+            OnDialog(Of frmLOGPrefs)(Sub(p)
+                                         p.cbReadMode.SelectedIndex = 0
+                                         p.cbMakeUseOfC2Pointers.SelectedIndex = 0
+                                         p.cbUtilizeAccurateStream.SelectedIndex = CInt(c(0))
+                                         p.bOK.PerformClick()
+                                     End Sub)
+            Using p As New frmLOGPrefs
+                p.ShowDialog()
+            End Using
+            Assert.Equal(c(1), mCUE.Props.UserSet.LOGCorVal.ReadModeShort)
+        Next
         OnDialog(Of frmLOGPrefs)(Sub(p)
                                      Assert.Equal("No", p.cbDefeatAudioCache.Text)
                                      p.bDefault.PerformClick()

@@ -65,6 +65,9 @@ Public Class OpenFolderAndLOGTests
         ' The pregap ends the previous file: 3:20.00 less two seconds.
         Assert.Contains("  TRACK 2 AUDIO" & vbCrLf & "    TITLE ""Beat on the Brat""" & vbCrLf & "    PERFORMER ""Ramones""" & vbCrLf & _
             "    INDEX 00 03:18:00" & vbCrLf & "FILE ""Beat on the Brat.wav"" WAVE" & vbCrLf & "    INDEX 01 00:00:00", f.tbCUE.Text)
+        ' Audio before the first track's file is a PREGAP ahead of its INDEX 01.
+        f.OpenLOG(WriteText(NewFolder(), "Ramones.log", EnglishLog.Replace("|         0    |", "|        32    |")))
+        Assert.Contains("    PREGAP 00:00:32" & vbCrLf & "    INDEX 01 00:00:00" & vbCrLf & "  TRACK 2 AUDIO", f.tbCUE.Text)
     End Sub
 
     <Fact>

@@ -64,6 +64,8 @@ Class FlacReader
         Dim status As Integer = FLAC__stream_decoder_init_file(context, input, writ, _
          metadata, err, IntPtr.Zero)
         If status <> 0 Then
+            mdlCalcCRC.CRChaveError = True
+            mdlCalcCRC.CRCmsg &= String.Format("*** FLAC: cannot open file: {0}!", status) & vbLf
         End If
     End Sub
 
@@ -230,7 +232,8 @@ Class FlacReader
         ' is the fraction done.
         processedSamples += samplecount
 
-        Dim CalcProcent As Integer = (processedSamples / totalSamples) * 100
+        ' A stream that leaves its length unset (0) reports no progress.
+        Dim CalcProcent As Integer = If(totalSamples > 0, (processedSamples / totalSamples) * 100, 0)
         If CalcProcent > LastValue Then
             vars.pFrmCRCCalculator.Invoke(vars.pFrmCRCCalculator.myDelegatePB, CalcProcent)
 
@@ -258,6 +261,9 @@ Class FlacReader
     Private Sub Check(ByVal result As Boolean, ByVal operation As String)
         If Not result Then
             Dim state As DecoderState = FLAC__stream_decoder_get_state(context)
+            ' The run is marked failed, so a CRC of partial data is not shown as the file's.
+            mdlCalcCRC.CRChaveError = True
+            mdlCalcCRC.CRCmsg &= String.Format("*** FLAC: {0} failed: {1}!", operation, state) & vbLf
         End If
     End Sub
     ''' <summary>
@@ -267,8 +273,7 @@ Class FlacReader
         ' Decoding runs synchronously: every FWrite call happens on this thread before
         ' process_until_end_of_stream returns.
         Dim done As Boolean = FLAC__stream_decoder_process_until_end_of_stream(context)
-        Check(FLAC__stream_decoder_process_until_end_of_stream(context), _
-         "process until eof")
+        Check(done, "process until eof")
     End Sub
 
     ''' <summary>
@@ -299,9 +304,10 @@ Class FlacReader
 
 #Region "structs"
     ' Delegates
+    ' libFLAC reads the write callback's status: FWrite's False is 0, "continue".
     <UnmanagedFunctionPointer(CallingConvention.Cdecl)> _
-    Private Delegate Sub WriteCallback(ByVal context As IntPtr, ByVal frame As IntPtr, _
-     ByVal buffer As IntPtr, ByVal userData As IntPtr)
+    Private Delegate Function WriteCallback(ByVal context As IntPtr, ByVal frame As IntPtr, _
+     ByVal buffer As IntPtr, ByVal userData As IntPtr) As Boolean
     ''' <summary>
     ''' The callbacks use Cdecl to match libFLAC's C calling convention, and their parameter lists
     ''' must match the native callbacks.

@@ -34,6 +34,16 @@ Module StubServer
 
     Private Sub Send(ByVal ctx As HttpListenerContext, ByVal body As Byte(), ByVal contentType As String)
         ctx.Response.ContentType = contentType
+        ' As the real services do, a client that accepts gzip gets the body compressed.
+        If If(ctx.Request.Headers("Accept-Encoding"), "").Contains("gzip") Then
+            Using ms As New MemoryStream()
+                Using gz As New IO.Compression.GZipStream(ms, IO.Compression.CompressionMode.Compress)
+                    gz.Write(body, 0, body.Length)
+                End Using
+                body = ms.ToArray()
+            End Using
+            ctx.Response.AddHeader("Content-Encoding", "gzip")
+        End If
         ctx.Response.ContentLength64 = body.Length
         ctx.Response.OutputStream.Write(body, 0, body.Length)
     End Sub
