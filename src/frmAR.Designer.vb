@@ -95,7 +95,7 @@ Partial Class frmAR
         'sfdAR
         '
         Me.sfdAR.FileName = "accurateRip"
-        Me.sfdAR.Filter = "txt|*txt|All files|*.*"
+        Me.sfdAR.Filter = "txt|*.txt|All files|*.*"
         '
         'frmAR
         '

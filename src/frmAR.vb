@@ -21,8 +21,9 @@ Public Class frmAR
         Dim sw As StreamWriter
 
         If sfdAR.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' ".txt" is always appended to the chosen name, and an existing file is overwritten.
-            sw = New StreamWriter(sfdAR.FileName & ".txt", False, Encoding.UTF8)
+            ' The dialog adds ".txt" to a name without an extension, and an existing file is
+            ' overwritten.
+            sw = New StreamWriter(sfdAR.FileName, False, Encoding.UTF8)
             sw.Write(tbARResume.Text)
             sw.Close()
         End If

@@ -134,7 +134,8 @@ Partial Public Class frmDiscogs
             Dim intBytesRead As Integer = HttpRes.GetResponseStream.Read(ReadBytes, 0, 4096)
             DownloadedBytes += intBytesRead
             ' Example: 8192 of 40960 bytes gives 8192 * 100 / 40960 = 20.
-            percentDone = CShort((DownloadedBytes * 100) / fileSize)
+            ' A response without a length (-1) shows no progress.
+            If fileSize > 0 Then percentDone = CShort((DownloadedBytes * 100) / fileSize)
             ' Progress is reported before the zero-byte check, so the last report reaches 100 when
             ' the length matches.
             Invoke(mChange, fileSize, DownloadedBytes, percentDone)

@@ -471,8 +471,10 @@ Public Class frmImport
 
     Private Sub rtbImport_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rtbImport.TextChanged
 
-        ' Reparses the whole text on every edit.
+        ' Reparses the whole text on every edit; paste, cut, undo and Delete change the line
+        ' count too.
         FromTextToWGV()
+        PaintLineNumberPanel() ' invalidate to repaint the line numberpanel
 
     End Sub
 

@@ -402,6 +402,11 @@ Public Class frmImportFromText
         End If
     End Sub
 
+    Private Sub rtbImport_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rtbImport.TextChanged
+        ' Paste, cut, undo and Delete change the line count too.
+        PaintLineNumberPanel()
+    End Sub
+
     Private Sub tsmiToolsViewNumberPanel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiToolsViewNumberPanel.CheckedChanged
         Props.UserSet.ViewLineNumbersInEditor = tsmiToolsViewNumberPanel.Checked
 

@@ -257,6 +257,7 @@ Public Class frmSelectCover
                     Dim myTransparentBrush As Brush = New SolidBrush(myColor)
                     Dim myRects As Rectangle() = {rect}
                     g.FillRectangles(myTransparentBrush, myRects)
+                    myTransparentBrush.Dispose()
                     g.Save()
                 End Using
                 pbCover.Image = tImg
@@ -364,11 +365,11 @@ Public Class frmSelectCover
 
     Public Sub Draw(ByVal g As Graphics)
         ' draw rect
-        g.DrawRectangle(New Pen(Color.Red), rectManual)
+        g.DrawRectangle(Pens.Red, rectManual)
 
         For Each p As PosSizableRect In [Enum].GetValues(GetType(PosSizableRect))
             ' draw rect's node
-            g.DrawRectangle(New Pen(Color.Red), GetRect(p))
+            g.DrawRectangle(Pens.Red, GetRect(p))
         Next
     End Sub
 
@@ -658,7 +659,7 @@ Public Class frmSelectCover
     End Sub
 
     ''' <summary>
-    ''' Any exception while loading the dropped file is swallowed.
+    ''' A dropped file that cannot be loaded is reported.
     ''' </summary>
     Private Sub pbCover_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles pbCover.DragDrop
         Try
@@ -667,7 +668,7 @@ Public Class frmSelectCover
                 ShowImage()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, myAppPref.AppName)
         End Try
     End Sub
 

@@ -714,7 +714,8 @@ Label1:
         Dim result As sErrPar
         Dim IndLanguage As Integer, NumTr As Integer
         Dim isLanguage As Boolean = False
-        Dim iInfo As Integer, jInfo As Integer, n As Integer, m As Integer
+        ' n stays -1, no drive in the database, when the log names none.
+        Dim iInfo As Integer, jInfo As Integer, n As Integer = -1, m As Integer
 
         Dim stack() As String
         Dim CorAgains As UserSet.eStatus

@@ -400,7 +400,7 @@ Module mCUE
                 ' A doubled apostrophe opens at the line start or after a space or "(", so
                 ' "''Hello''" becomes "«Hello»".
                 Dim OpenLeft As String = "(^| |\()('')"
-                Dim CloseRight As String = "('')($| |\)|,|.)"
+                Dim CloseRight As String = "('')($| |\)|,|\.)"
                 quotes = Regex.Replace(srcText, OpenLeft, "$1«", RegexOptions.Multiline)
                 quotes = Regex.Replace(quotes, CloseRight, "»$2", RegexOptions.Multiline)
             Case 1
@@ -408,7 +408,7 @@ Module mCUE
                 quotes = Regex.Replace(srcText, Open_Close, "''", RegexOptions.Multiline)
             Case 2
                 Dim OpenLeft As String = "(^| |\()("")"
-                Dim CloseRight As String = "("")($| |\)|,|.)"
+                Dim CloseRight As String = "("")($| |\)|,|\.)"
                 quotes = Regex.Replace(srcText, OpenLeft, "$1«", RegexOptions.Multiline)
                 quotes = Regex.Replace(quotes, CloseRight, "»$2", RegexOptions.Multiline)
             Case 3
@@ -543,9 +543,9 @@ Module mCUE
     End Function
 
     Public Function ReplaceNoANSISymbols(ByVal s As String) As String
-        ' Index 1 is UTF-8, which can hold any character, so the filtering is skipped for it
-        ' unless it is forced.
-        If Props.UserSet.ReplaceNoANSISymbols Or Props.UserSet.EncodingOut <> 1 Then
+        ' Indexes 1 and 2 are UTF-8, which can hold any character, so the filtering is skipped
+        ' for them unless it is forced.
+        If Props.UserSet.ReplaceNoANSISymbols Or (Props.UserSet.EncodingOut <> 1 And Props.UserSet.EncodingOut <> 2) Then
             Dim c As Char
             Dim ResultStr As New StringBuilder
             Dim FromEncoding As Encoding = Encoding.UTF8

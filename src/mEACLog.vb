@@ -329,7 +329,8 @@ Partial Module mEACLog
             Dim indexStartFile As Integer
             Dim indexEndFile As Integer
 
-            While myStream.Peek <> -1
+            ' Runs until ReadLine gives Nothing, so the last line is examined too.
+            While TitlePerf IsNot Nothing
                uLine = TitlePerf.Trim(" ")
                ' Lines starting with TrackQuality are skipped on purpose. This test must stay
                ' ahead of the Track test, so that such a line is never read as a track header even
@@ -368,8 +369,9 @@ Partial Module mEACLog
                      ' "C:\Music\01 - Song.wav" gives "01 - Song" and then "Song".
                      indexStartFile = EACTOC.Filename.LastIndexOf("\") + 1
                      indexEndFile = EACTOC.Filename.LastIndexOf(".")
-                     If indexEndFile = -1 Then
-                        indexEndFile = EACTOC.Filename.Length - 1
+                     ' A dot only in a folder name is no extension either.
+                     If indexEndFile < indexStartFile Then
+                        indexEndFile = EACTOC.Filename.Length
                      End If
                      TmpStr = System.Text.RegularExpressions.Regex.Replace(EACTOC.Filename.Substring(indexStartFile, (indexEndFile - indexStartFile)), "^([\d\W]+)", "", System.Text.RegularExpressions.RegexOptions.Multiline)
                      EACTOC.Filename = TmpStr
@@ -382,7 +384,7 @@ Partial Module mEACLog
                   End If
                End If
                line = myStream.ReadLine()
-               TitlePerf = line.Trim(" ")
+               TitlePerf = line?.Trim(" ")
             End While
             ReadLOG = True
          Else

@@ -87,6 +87,7 @@ Public Module mImage
          ' This DrawImage overload takes the target rectangle first. srcRect is the area filled in
          ' dest, and destRect is the area cut from the source.
          grDest.DrawImage(src.Image, srcRect, destRect, GraphicsUnit.Pixel)
+         grDest.Dispose()
 
          If dstFormat = ePictureFormat.png Then dest.Image.MakeTransparent()
 
