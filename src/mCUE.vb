@@ -256,8 +256,8 @@ Module mCUE
     Public Function RemoveFile(ByVal srcFileName As String, ByVal dstFileName As String) As sFileReport
         RemoveFile.Msg = ""
         ' Runs of backslashes, with any spaces just before them, collapse to one backslash, so "a
-        ' \\b" becomes "a\b"; a UNC path's leading "\\" stays. This keeps the case-insensitive name comparison below from failing
-        ' on doubled separators.
+        ' \\b" becomes "a\b"; a UNC path's leading "\\" stays. This keeps the case-insensitive
+        ' name comparison below from failing on doubled separators.
         srcFileName = Regex.Replace(srcFileName, "(?!^)([ \\]+|)[\\]+( [ \\]+|)", "\")
         dstFileName = Regex.Replace(dstFileName, "(?!^)([ \\]+|)[\\]+( [ \\]+|)", "\")
         ' Names that are equal ignoring case point at the same file, so a case-only rename goes
