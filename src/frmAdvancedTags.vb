@@ -28,7 +28,7 @@ Public Class frmAdvancedTags
         Me.TopMost = frmMain.TopMost
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSaveAndNext.Click
+    Private Sub bSaveAndNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSaveAndNext.Click
         ' Edits are read and written to the current row before CurNum moves, so they apply to the
         ' track being left.
         frmMain.GetMoreTagValue(Me)

@@ -15,7 +15,7 @@ Public Class frmCRCCalculator
     ''' Runs once the form is shown: under Mono a result written into rtbInfo while the form is
     ''' still becoming visible breaks the RichTextBox's layout.
     ''' </summary>
-    Private Sub frmCRCReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmCRCCalculator_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         pbCalcCRC.Visible = True
 
         ' Set before the calculation starts, since the display callbacks write through this

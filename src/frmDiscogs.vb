@@ -193,7 +193,7 @@ Partial Public Class frmDiscogs
         ' Add any initialization after the InitializeComponent() call.
         Me.TopMost = My.Forms.frmMain.TopMost
     End Sub
-    Private Sub frmFreeDB_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+    Private Sub frmDiscogs_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
         My.Forms.frmMain.TopMost = Me.TopMost
     End Sub
 

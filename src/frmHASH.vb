@@ -6,7 +6,7 @@ Public Class frmHASH
     Public FileName As String
 
     Public Structure sHASH
-        Dim SRC32 As String
+        Dim CRC32 As String
         Dim MD5 As String
         Dim SHA1 As String
         Dim elapsedTime As String
@@ -58,7 +58,7 @@ Public Class frmHASH
     End Sub
 
     Public Sub ShowHASH(ByVal HASH As sHASH)
-        Me.tbCRC32.Text = HASH.SRC32
+        Me.tbCRC32.Text = HASH.CRC32
         Me.tbMD5.Text = HASH.MD5
         Me.tbSHA1.Text = HASH.SHA1
     End Sub
@@ -87,7 +87,7 @@ Public Class frmHASH
         crc = crc32.GetCrc32(fs)
         fs.Close()
         ' X8 pads to eight hex digits: 255 gives "000000FF", and -1 gives "FFFFFFFF".
-        HASH.SRC32 = String.Format("{0:X8}", crc)
+        HASH.CRC32 = String.Format("{0:X8}", crc)
 
         vars.frmH.Invoke(vars.frmH.myDelegateStatus, "Wait. Calc MD5")
         fs = New System.IO.FileStream(hashFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read, 8192)

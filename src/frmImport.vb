@@ -1,4 +1,3 @@
-Imports System.Runtime.InteropServices
 Imports System.Text
 Imports System.IO
 Imports System.Text.RegularExpressions
@@ -15,9 +14,6 @@ Public Class frmImport
         Dim performer As String
         Dim songwriter As String
     End Structure
-
-
-    Private Declare Auto Function SendMessage Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As IntPtr
 
     Public Sub New()
 
@@ -103,8 +99,6 @@ Public Class frmImport
 
         Dim s As String = "" 'TEST
 
-        Dim arrlist As ArrayList = New ArrayList() 'TEST
-
         Dim yplusFontSize As Single
 
         ' Stops once a line's top passes the bottom of the clip area, or at the line count.
@@ -149,8 +143,8 @@ Public Class frmImport
             Throw New ArgumentOutOfRangeException("lineNumber")
         End If
 
-        ' &HBB is EM_LINEINDEX. It returns the index of the first character of the line, or -1
-        ' when the line number is past the last line.
+        ' The index of the first character of the line, or -1 when the line number is past the
+        ' last line.
         Return rtbImport.GetFirstCharIndexFromLine(lineNumber)
     End Function
 
@@ -249,7 +243,7 @@ Public Class frmImport
         End If
     End Sub
 
-    Private Sub RTBtracklist_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) _
+    Private Sub rtbImport_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) _
         Handles rtbImport.DragDrop
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
@@ -272,7 +266,7 @@ Public Class frmImport
 
     End Sub
 
-    Private Sub RTBtracklist_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) _
+    Private Sub rtbImport_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) _
         Handles rtbImport.DragEnter
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then

@@ -7,12 +7,6 @@ Public Class frmImportFromText
         Me.TopMost = frmMain.TopMost
     End Sub
 
-#Region "API"
-    <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="SendMessage", CharSet:=System.Runtime.InteropServices.CharSet.Auto)> _
-    Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As IntPtr
-    End Function
-#End Region
-
 #Region "Variables"
     ''' <summary>
     ''' Values start at 1.
@@ -31,8 +25,8 @@ Public Class frmImportFromText
 
 #End Region
 
-#Region "RTBtracklist -- DragDrop -- DragEnter"
-    Private Sub RTBtracklist_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtbImport.DragDrop
+#Region "rtbImport -- DragDrop -- DragEnter"
+    Private Sub rtbImport_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtbImport.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
 
             Dim FilesFiles As Object = e.Data.GetData(DataFormats.FileDrop)
@@ -54,7 +48,7 @@ Public Class frmImportFromText
         End If
     End Sub
 
-    Private Sub RTBtracklist_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtbImport.DragEnter
+    Private Sub rtbImport_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtbImport.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
         ElseIf e.Data.GetDataPresent(DataFormats.Text) Then
@@ -263,8 +257,6 @@ Public Class frmImportFromText
 
         Dim numberstring As String = ""
 
-
-        Dim numbers_list As ArrayList = New ArrayList
         Dim y_pos As Single
         ' Once the text ends above the panel bottom, y_pos stops advancing, and only the check
         ' against lastlinenumberineditor ends this loop.

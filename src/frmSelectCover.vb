@@ -53,7 +53,7 @@ Public Class frmSelectCover
     ''' <summary>
     ''' Passes this dialog's TopMost back to frmMain. In New it was copied the other way.
     ''' </summary>
-    Private Sub frmFreeDB_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub frmSelectCover_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         frmMain.TopMost = Me.TopMost
     End Sub
 

@@ -79,7 +79,7 @@ Public Class frmShowLOGFile
     Private CLRError As Color = Color.Red
     Private CLRwarning As Color = Color.DarkOrange
 
-    Private Sub RTBtracklist_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtbLOG.DragDrop
+    Private Sub rtbLOG_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtbLOG.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) = True Then
             Dim FilesPath As Object = e.Data.GetData(DataFormats.FileDrop)
             Dim FileName As String = FilesPath(0)
@@ -100,7 +100,7 @@ Public Class frmShowLOGFile
             UpdateReport()
         End If
     End Sub
-    Private Sub RTBtracklist_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtbLOG.DragEnter
+    Private Sub rtbLOG_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles rtbLOG.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) = True Then
             e.Effect = DragDropEffects.Copy
         ElseIf e.Data.GetDataPresent(DataFormats.Text) = True Then
@@ -200,7 +200,7 @@ Public Class frmShowLOGFile
         ' Model must hold at least one drive, or setting index 0 throws.
         cbCDDrive.SelectedIndex = 0
     End Sub
-    Private Sub frmSelectSrcFile_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub frmShowLOGFile_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         frmMain.TopMost = Me.TopMost
     End Sub
     Private Sub dgwSelectSrcFile_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgwSelectSrcFile.SelectionChanged
@@ -343,18 +343,15 @@ Public Class frmShowLOGFile
 
         Dim sep As String = ":"
         Dim sepChar() As Char = sep.ToCharArray()
-        Dim DifInfo As Integer = 0
         LOGStat.isError = False
         LOGStat.isWarning = False
         Dim result As sErrPar
-        Dim IndLanguage As Integer, NumTr As Integer
         Dim isLanguage As Boolean = False
 
         Dim stack() As String
-        Dim CorAgains As UserSet.eStatus
 
         Dim LogInd As Integer = strs.Length - 1
-        Dim indLanguage_Crutch As Integer = -1
+        Dim IndLanguage As Integer = -1
         Dim SearchingStr As String
         Dim result_ As String
         For i = 0 To LogInd
@@ -413,10 +410,9 @@ Public Class frmShowLOGFile
                     End If
                     Dim j As Integer
                     For j = 0 To strs.Length - 1
-                        Dim sLOGVal As Integer = 0
-                        For sLOGVal = 0 To LOGLangs.Count - 1
-                            If strs(j).Contains(LOGLangs(sLOGVal).LanguageMarker) Then
-                                indLanguage_Crutch = sLOGVal
+                        For k As Integer = 0 To LOGLangs.Count - 1
+                            If strs(j).Contains(LOGLangs(k).LanguageMarker) Then
+                                IndLanguage = k
                                 isLanguage = True
                                 ' Setting parsing resumes on the line after the Adapter line, not
                                 ' after the marker line. The first line in file order holding any
@@ -449,16 +445,16 @@ Label1:
                     If stckLength > 1 Then
                         result_ = stack(0).Trim
                         SearchingStr = SearchingStr.Trim
-                        If SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).CombinedReadWriteOffsetCorrection) Then
+                        If SearchingStr.StartsWith(LOGLangs(IndLanguage).CombinedReadWriteOffsetCorrection) Then
                             LOGVal.CombinedReadWriteOffsetCorrection = True
                             Call selectColor(rtbLOG.GetFirstCharIndexFromLine(iInfo), strs(iInfo).Length, changeDrive, Props.UserSet.LOGCorVal.CombinedReadWriteOffsetCorrectionStatus)
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).SuspiciousPosition) Then
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).SuspiciousPosition) Then
                             LOGVal.SuspiciousPosition = True
                             Call selectColor(rtbLOG.GetFirstCharIndexFromLine(iInfo), strs(iInfo).Length, changeDrive, UserSet.eStatus.isError)
                             ' The text is appended, so several suspicious positions in one track
                             ' all reach the report.
                             aTrack.SuspiciousPosition += "  " + SearchingStr + " (E)" + vbCrLf
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).TimingProblem) Then
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).TimingProblem) Then
                             LOGVal.TimingProblem = True
                             Call selectColor(rtbLOG.GetFirstCharIndexFromLine(iInfo), strs(iInfo).Length, changeDrive, UserSet.eStatus.isError)
                             aTrack.TimingProblem += "  " + SearchingStr + " (E)" + vbCrLf
@@ -466,11 +462,11 @@ Label1:
 
                         SearchingStr = stack(1).Trim
                         Select Case result_
-                            Case LOGLangs(indLanguage_Crutch).ReadMode
+                            Case LOGLangs(IndLanguage).ReadMode
                                 ' Extra colons around the value are removed before the mode is
                                 ' looked up.
                                 SearchingStr = SearchingStr.Trim(":").Trim
-                                LOGVal.ReadMode = LOGLangs(indLanguage_Crutch).GetReadMode(SearchingStr)
+                                LOGVal.ReadMode = LOGLangs(IndLanguage).GetReadMode(SearchingStr)
                                 If LOGVal.ReadMode = UserSet.eReadMode.NoMode Then
                                     Call SelectError(LOGVal.ReadMode, Props.UserSet.LOGCorVal.ReadModeShort, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadModeStatus)
                                 Else
@@ -506,51 +502,51 @@ Label1:
                                         LOGVal.MakeUseOfC2Pointers = tC2Pointers
                                         LOGVal.UtilizeAccurateStream = tUtilizeAccurate
                                         LOGVal.DefeatAudioCache = tDefeatAudioCache
-                                        Call SelectError(LOGVal.ReadMode, props.UserSet.LOGCorVal.ReadModeShort, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadModeStatus)
+                                        Call SelectError(LOGVal.ReadMode, Props.UserSet.LOGCorVal.ReadModeShort, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadModeStatus)
                                     Else
-                                        Call SelectError(LOGVal.ReadMode, props.UserSet.LOGCorVal.ReadMode, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadModeStatus)
+                                        Call SelectError(LOGVal.ReadMode, Props.UserSet.LOGCorVal.ReadMode, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadModeStatus)
                                     End If
                                 End If
-                            Case LOGLangs(indLanguage_Crutch).UtilizeAccurateStream
-                                CheckYesNoPars(LOGVal.UtilizeAccurateStream, indLanguage_Crutch, SearchingStr, Props.UserSet.LOGCorVal.UtilizeAccurateStream, changeDrive, iInfo, Props.UserSet.LOGCorVal.UtilizeAccurateStreamStatus)
+                            Case LOGLangs(IndLanguage).UtilizeAccurateStream
+                                CheckYesNoPars(LOGVal.UtilizeAccurateStream, IndLanguage, SearchingStr, Props.UserSet.LOGCorVal.UtilizeAccurateStream, changeDrive, iInfo, Props.UserSet.LOGCorVal.UtilizeAccurateStreamStatus)
 
-                            Case LOGLangs(indLanguage_Crutch).DefeatAudioCache
-                                CheckYesNoPars(LOGVal.DefeatAudioCache, indLanguage_Crutch, SearchingStr, Props.UserSet.LOGCorVal.DefeatAudioCache, changeDrive, iInfo, Props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
+                            Case LOGLangs(IndLanguage).DefeatAudioCache
+                                CheckYesNoPars(LOGVal.DefeatAudioCache, IndLanguage, SearchingStr, Props.UserSet.LOGCorVal.DefeatAudioCache, changeDrive, iInfo, Props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
 
-                            Case LOGLangs(indLanguage_Crutch).MakeUseOfC2Pointers
-                                CheckYesNoPars(LOGVal.MakeUseOfC2Pointers, indLanguage_Crutch, SearchingStr, Props.UserSet.LOGCorVal.MakeUseOfC2Pointers, changeDrive, iInfo, Props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
+                            Case LOGLangs(IndLanguage).MakeUseOfC2Pointers
+                                CheckYesNoPars(LOGVal.MakeUseOfC2Pointers, IndLanguage, SearchingStr, Props.UserSet.LOGCorVal.MakeUseOfC2Pointers, changeDrive, iInfo, Props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
 
-                            Case LOGLangs(indLanguage_Crutch).ReadOffsetCorrection
+                            Case LOGLangs(IndLanguage).ReadOffsetCorrection
                                 LOGVal.ReadOffsetCorrection = SearchingStr
                                 ' The offset is only checked against the database when the drive
                                 ' was found there.
                                 If n > -1 Then
                                     If isAR Then Call SelectError(LOGVal.ReadOffsetCorrection, Model(n).CorrectionOffset, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadOffsetCorrectionStatus)
                                 End If
-                            Case LOGLangs(indLanguage_Crutch).OverradIntoLead_InAndLead_Out
-                                CheckYesNoPars(LOGVal.OverradIntoLead_InAndLead_Out, indLanguage_Crutch, SearchingStr, Props.UserSet.LOGCorVal.OverradIntoLead_InAndLead_Out, changeDrive, iInfo, Props.UserSet.LOGCorVal.OverradIntoLead_InAndLead_OutStatus)
+                            Case LOGLangs(IndLanguage).OverradIntoLead_InAndLead_Out
+                                CheckYesNoPars(LOGVal.OverradIntoLead_InAndLead_Out, IndLanguage, SearchingStr, Props.UserSet.LOGCorVal.OverradIntoLead_InAndLead_Out, changeDrive, iInfo, Props.UserSet.LOGCorVal.OverradIntoLead_InAndLead_OutStatus)
 
-                            Case LOGLangs(indLanguage_Crutch).FillUpMissingOffsetSamplesWithSilence
-                                CheckYesNoPars(LOGVal.FillUpMissingOffsetSamplesWithSilence, indLanguage_Crutch, SearchingStr, Props.UserSet.LOGCorVal.FillUpMissingOffsetSamplesWithSilence, changeDrive, iInfo, Props.UserSet.LOGCorVal.FillUpMissingOffsetSamplesWithSilenceStatus)
+                            Case LOGLangs(IndLanguage).FillUpMissingOffsetSamplesWithSilence
+                                CheckYesNoPars(LOGVal.FillUpMissingOffsetSamplesWithSilence, IndLanguage, SearchingStr, Props.UserSet.LOGCorVal.FillUpMissingOffsetSamplesWithSilence, changeDrive, iInfo, Props.UserSet.LOGCorVal.FillUpMissingOffsetSamplesWithSilenceStatus)
 
-                            Case LOGLangs(indLanguage_Crutch).DeleteLeadingAndTrailingSilentBlocks
-                                CheckYesNoPars(LOGVal.DeleteLeadingAndTrailingSilentBlocks, indLanguage_Crutch, SearchingStr, Props.UserSet.LOGCorVal.DeleteLeadingAndTrailingSilentBlocks, changeDrive, iInfo, Props.UserSet.LOGCorVal.DeleteLeadingAndTrailingSilentBlocksStatus)
+                            Case LOGLangs(IndLanguage).DeleteLeadingAndTrailingSilentBlocks
+                                CheckYesNoPars(LOGVal.DeleteLeadingAndTrailingSilentBlocks, IndLanguage, SearchingStr, Props.UserSet.LOGCorVal.DeleteLeadingAndTrailingSilentBlocks, changeDrive, iInfo, Props.UserSet.LOGCorVal.DeleteLeadingAndTrailingSilentBlocksStatus)
 
-                            Case LOGLangs(indLanguage_Crutch).NullSamplesUsedInCRCCalculations
-                                CheckYesNoPars(LOGVal.NullSamplesUsedInCRCCalculations, indLanguage_Crutch, SearchingStr, Props.UserSet.LOGCorVal.NullSamplesUsedInCRCCalculations, changeDrive, iInfo, Props.UserSet.LOGCorVal.NullSamplesUsedInCRCCalculationsStatus)
+                            Case LOGLangs(IndLanguage).NullSamplesUsedInCRCCalculations
+                                CheckYesNoPars(LOGVal.NullSamplesUsedInCRCCalculations, IndLanguage, SearchingStr, Props.UserSet.LOGCorVal.NullSamplesUsedInCRCCalculations, changeDrive, iInfo, Props.UserSet.LOGCorVal.NullSamplesUsedInCRCCalculationsStatus)
 
-                            Case LOGLangs(indLanguage_Crutch).GapHandling
-                                LOGVal.GapHandling = LOGLangs(indLanguage_Crutch).GetGapHandling(SearchingStr)
+                            Case LOGLangs(IndLanguage).GapHandling
+                                LOGVal.GapHandling = LOGLangs(IndLanguage).GetGapHandling(SearchingStr)
                                 Call SelectError(LOGVal.GapHandling, Props.UserSet.LOGCorVal.GapHandling, changeDrive, iInfo, Props.UserSet.LOGCorVal.GapHandlingStatus)
 
                         End Select
                     Else
                         SearchingStr = SearchingStr.Trim(" ")
-                        If SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).ThereWereErrors) Then
+                        If SearchingStr.StartsWith(LOGLangs(IndLanguage).ThereWereErrors) Then
                             LOGVal.ThereWereErrors = True
                             Call selectColor(rtbLOG.GetFirstCharIndexFromLine(iInfo), strs(iInfo).Length, changeDrive, Props.UserSet.LOGCorVal.ThereWereErrorsStatus)
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).TrackQuality) Then
-                            jInfo = LOGLangs(indLanguage_Crutch).TrackQuality.Length
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).TrackQuality) Then
+                            jInfo = LOGLangs(IndLanguage).TrackQuality.Length
                             ' Spaces and percent signs are removed and the rest is parsed with
                             ' en-US rules, so " 99.8 %" gives 99.8. Text that is still not a
                             ' number makes Double.Parse throw.
@@ -562,61 +558,61 @@ Label1:
                                 ' line so the highlight starts just after the marker. Example: a
                                 ' marker of 13 characters found at position 5 gives a highlight
                                 ' from character 18 to the end of the line.
-                                jInfo += strs(iInfo).IndexOf(LOGLangs(indLanguage_Crutch).TrackQuality)
+                                jInfo += strs(iInfo).IndexOf(LOGLangs(IndLanguage).TrackQuality)
                                 Call selectColor(rtbLOG.GetFirstCharIndexFromLine(iInfo) + jInfo, strs(iInfo).Length - jInfo, changeDrive, Props.UserSet.LOGCorVal.TrackQualityStatus)
                             End If
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).CopyAborted) Then
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).CopyAborted) Then
                             LOGVal.CopyAborted = True
                             Call selectColor(rtbLOG.GetFirstCharIndexFromLine(iInfo), strs(iInfo).Length, changeDrive, UserSet.eStatus.isError)
                             aTrack.CopyAborted = SearchingStr
                             ' An aborted copy also closes the track, so later lines start a fresh
                             ' record.
-                            Call GetTrackerror(aTrack, indLanguage_Crutch, changeDrive, rId)
+                            Call GetTrackerror(aTrack, IndLanguage, changeDrive, rId)
                             aTrack = New sTrack(-1, "", "", "", "", "", "", "", "")
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).Track) Then
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).Track) Then
                             Dim it As Integer
-                            jInfo = LOGLangs(indLanguage_Crutch).Track.Length
+                            jInfo = LOGLangs(IndLanguage).Track.Length
                             Dim str As String = SearchingStr.Substring(jInfo)
                             ' Only a numeric "Track N" header starts a new track. The previous
                             ' track is reported and reset first, so its CRC and quality data never
                             ' merge into the next one.
                             If Int32.TryParse(str.Trim(" "), it) Then
                                 If aTrack.track <> -1 Then
-                                    Call GetTrackerror(aTrack, indLanguage_Crutch, changeDrive, rId)
+                                    Call GetTrackerror(aTrack, IndLanguage, changeDrive, rId)
                                     aTrack = New sTrack(-1, "", "", "", "", "", "", "", "")
                                 End If
                                 aTrack.track = it
                             End If
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).RangeQuality) Then
-                            jInfo = LOGLangs(indLanguage_Crutch).RangeQuality.Length
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).RangeQuality) Then
+                            jInfo = LOGLangs(IndLanguage).RangeQuality.Length
                             Dim rangeQual As Double = Double.Parse(System.Text.RegularExpressions.Regex.Replace(SearchingStr.Substring(jInfo), " |%", ""), System.Globalization.CultureInfo.GetCultureInfo("en-US"))
                             If rangeQual < 100 Then
                                 aTrack.RangeQuality = SearchingStr
                                 LOGVal.TrackQuality = -1
                                 ' This uses the same offset arithmetic as track quality, measured
                                 ' on the untrimmed line.
-                                jInfo += strs(iInfo).IndexOf(LOGLangs(indLanguage_Crutch).RangeQuality)
+                                jInfo += strs(iInfo).IndexOf(LOGLangs(IndLanguage).RangeQuality)
                                 Call selectColor(rtbLOG.GetFirstCharIndexFromLine(iInfo) + jInfo, strs(iInfo).Length - jInfo, changeDrive, Props.UserSet.LOGCorVal.RangeQualityStatus)
                             End If
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).CRCTest) Then
-                            jInfo = LOGLangs(indLanguage_Crutch).CRCTest.Length
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).CRCTest) Then
+                            jInfo = LOGLangs(IndLanguage).CRCTest.Length
                             Dim str As String = SearchingStr.Substring(jInfo)
                             aTrack.TestCRC = str.Trim(" ")
                             aTrack.TestCRCInd = iInfo
 
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).CRCCopy) Then
-                            jInfo = LOGLangs(indLanguage_Crutch).CRCCopy.Length
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).CRCCopy) Then
+                            jInfo = LOGLangs(IndLanguage).CRCCopy.Length
                             Dim str As String = SearchingStr.Substring(jInfo)
                             aTrack.CopyCRC = str.Trim(" ")
                             aTrack.CopyCRCInd = iInfo
-                        ElseIf SearchingStr.StartsWith(LOGLangs(indLanguage_Crutch).Copy) Then
+                        ElseIf SearchingStr.StartsWith(LOGLangs(IndLanguage).Copy) Then
                             ' A Copy line closes the current track record. Because the ElseIf
                             ' chain takes the first marker that matches, its order matters
                             ' whenever one marker is a prefix of another.
-                            jInfo = LOGLangs(indLanguage_Crutch).Copy.Length
+                            jInfo = LOGLangs(IndLanguage).Copy.Length
                             Dim str As String = SearchingStr.Substring(jInfo)
                             aTrack.Copy = str.Trim(" ")
-                            Call GetTrackerror(aTrack, indLanguage_Crutch, changeDrive, rId)
+                            Call GetTrackerror(aTrack, IndLanguage, changeDrive, rId)
                             aTrack = New sTrack(-1, "", "", "", "", "", "", "", "")
                         End If
                     End If
@@ -626,23 +622,23 @@ Label1:
         ' Errors is only a default. The final block always sets the code.
         result.message = ""
         result.Code = eErrPar.Errors
-        If indLanguage_Crutch > -1 Then 'String Language
+        If IndLanguage > -1 Then 'String Language
             ' This reports a final track whose Copy line never appeared.
             If aTrack.track <> -1 Then
-                Call GetTrackerror(aTrack, indLanguage_Crutch, changeDrive, rId)
+                Call GetTrackerror(aTrack, IndLanguage, changeDrive, rId)
             End If
             ' This is the same split as in parsing: combined modes are compared with
             ' ReadModeShort, and plain modes with ReadMode.
             If (LOGVal.ReadMode > UserSet.eReadMode.SecureWithNOC2NOAccurateStreamNODisableCache) Then
-                result.message += GetErrLOGPar(LOGVal.ReadMode, props.UserSet.LOGCorVal.ReadModeShort, LOGLangs(indLanguage_Crutch).ReadMode, LOGLangs(indLanguage_Crutch).GetReadModeStr(LOGVal.ReadMode), props.UserSet.LOGCorVal.ReadModeStatus)
+                result.message += GetErrLOGPar(LOGVal.ReadMode, Props.UserSet.LOGCorVal.ReadModeShort, LOGLangs(IndLanguage).ReadMode, LOGLangs(IndLanguage).GetReadModeStr(LOGVal.ReadMode), Props.UserSet.LOGCorVal.ReadModeStatus)
             Else
-                result.message += GetErrLOGPar(LOGVal.ReadMode, props.UserSet.LOGCorVal.ReadMode, LOGLangs(indLanguage_Crutch).ReadMode, LOGLangs(indLanguage_Crutch).GetReadModeStr(LOGVal.ReadMode), props.UserSet.LOGCorVal.ReadModeStatus)
+                result.message += GetErrLOGPar(LOGVal.ReadMode, Props.UserSet.LOGCorVal.ReadMode, LOGLangs(IndLanguage).ReadMode, LOGLangs(IndLanguage).GetReadModeStr(LOGVal.ReadMode), Props.UserSet.LOGCorVal.ReadModeStatus)
             End If
-            result.message += GetErrLOGPar(LOGVal.UtilizeAccurateStream, props.UserSet.LOGCorVal.UtilizeAccurateStream, LOGLangs(indLanguage_Crutch).UtilizeAccurateStream, LOGLangs(indLanguage_Crutch).GetYesNoStr(LOGVal.UtilizeAccurateStream), props.UserSet.LOGCorVal.UtilizeAccurateStreamStatus)
-            result.message += GetErrLOGPar(LOGVal.DefeatAudioCache, props.UserSet.LOGCorVal.DefeatAudioCache, LOGLangs(indLanguage_Crutch).DefeatAudioCache, LOGLangs(indLanguage_Crutch).GetYesNoStr(LOGVal.DefeatAudioCache), props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
-            result.message += GetErrLOGPar(LOGVal.MakeUseOfC2Pointers, props.UserSet.LOGCorVal.MakeUseOfC2Pointers, LOGLangs(indLanguage_Crutch).MakeUseOfC2Pointers, LOGLangs(indLanguage_Crutch).GetYesNoStr(LOGVal.MakeUseOfC2Pointers), props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
+            result.message += GetErrLOGPar(LOGVal.UtilizeAccurateStream, Props.UserSet.LOGCorVal.UtilizeAccurateStream, LOGLangs(IndLanguage).UtilizeAccurateStream, LOGLangs(IndLanguage).GetYesNoStr(LOGVal.UtilizeAccurateStream), Props.UserSet.LOGCorVal.UtilizeAccurateStreamStatus)
+            result.message += GetErrLOGPar(LOGVal.DefeatAudioCache, Props.UserSet.LOGCorVal.DefeatAudioCache, LOGLangs(IndLanguage).DefeatAudioCache, LOGLangs(IndLanguage).GetYesNoStr(LOGVal.DefeatAudioCache), Props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
+            result.message += GetErrLOGPar(LOGVal.MakeUseOfC2Pointers, Props.UserSet.LOGCorVal.MakeUseOfC2Pointers, LOGLangs(IndLanguage).MakeUseOfC2Pointers, LOGLangs(IndLanguage).GetYesNoStr(LOGVal.MakeUseOfC2Pointers), Props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
             If LOGVal.CombinedReadWriteOffsetCorrection Then
-                result.message += LOGLangs(indLanguage_Crutch).CombinedReadWriteOffsetCorrection + " (E)" + vbCrLf
+                result.message += LOGLangs(IndLanguage).CombinedReadWriteOffsetCorrection + " (E)" + vbCrLf
                 LOGStat.isError = True
             End If
             If n > -1 Then
@@ -653,7 +649,7 @@ Label1:
                     If isAR Then
                         ' Both sides go through CInt, so "+48" and "48" compare equal.
                         If CInt(Model(n).CorrectionOffset) <> CInt(LOGVal.ReadOffsetCorrection) Then
-                            result.message += LOGLangs(indLanguage_Crutch).ReadOffsetCorrection + " : " + LOGVal.ReadOffsetCorrection + " (E)" + vbCrLf
+                            result.message += LOGLangs(IndLanguage).ReadOffsetCorrection + " : " + LOGVal.ReadOffsetCorrection + " (E)" + vbCrLf
                             LOGStat.isError = True
                         End If
                     End If
@@ -662,16 +658,16 @@ Label1:
                 result.message += "This CD Drive is not in the database (W)" + vbCrLf
                 LOGStat.isWarning = True
             End If
-            result.message += GetErrLOGPar(LOGVal.OverradIntoLead_InAndLead_Out, props.UserSet.LOGCorVal.OverradIntoLead_InAndLead_Out, LOGLangs(indLanguage_Crutch).OverradIntoLead_InAndLead_Out, LOGLangs(indLanguage_Crutch).GetYesNoStr(LOGVal.OverradIntoLead_InAndLead_Out), props.UserSet.LOGCorVal.OverradIntoLead_InAndLead_OutStatus)
-            result.message += GetErrLOGPar(LOGVal.FillUpMissingOffsetSamplesWithSilence, props.UserSet.LOGCorVal.FillUpMissingOffsetSamplesWithSilence, LOGLangs(indLanguage_Crutch).FillUpMissingOffsetSamplesWithSilence, LOGLangs(indLanguage_Crutch).GetYesNoStr(LOGVal.FillUpMissingOffsetSamplesWithSilence), props.UserSet.LOGCorVal.FillUpMissingOffsetSamplesWithSilenceStatus)
-            result.message += GetErrLOGPar(LOGVal.DeleteLeadingAndTrailingSilentBlocks, props.UserSet.LOGCorVal.DeleteLeadingAndTrailingSilentBlocks, LOGLangs(indLanguage_Crutch).DeleteLeadingAndTrailingSilentBlocks, LOGLangs(indLanguage_Crutch).GetYesNoStr(LOGVal.DeleteLeadingAndTrailingSilentBlocks), props.UserSet.LOGCorVal.DeleteLeadingAndTrailingSilentBlocksStatus)
-            result.message += GetErrLOGPar(LOGVal.NullSamplesUsedInCRCCalculations, props.UserSet.LOGCorVal.NullSamplesUsedInCRCCalculations, LOGLangs(indLanguage_Crutch).NullSamplesUsedInCRCCalculations, LOGLangs(indLanguage_Crutch).GetYesNoStr(LOGVal.NullSamplesUsedInCRCCalculations), props.UserSet.LOGCorVal.NullSamplesUsedInCRCCalculationsStatus)
-            result.message += GetErrLOGPar(LOGVal.GapHandling, props.UserSet.LOGCorVal.GapHandling, LOGLangs(indLanguage_Crutch).GapHandling, LOGLangs(indLanguage_Crutch).GetGapHandlingStr(LOGVal.GapHandling), props.UserSet.LOGCorVal.GapHandlingStatus)
+            result.message += GetErrLOGPar(LOGVal.OverradIntoLead_InAndLead_Out, Props.UserSet.LOGCorVal.OverradIntoLead_InAndLead_Out, LOGLangs(IndLanguage).OverradIntoLead_InAndLead_Out, LOGLangs(IndLanguage).GetYesNoStr(LOGVal.OverradIntoLead_InAndLead_Out), Props.UserSet.LOGCorVal.OverradIntoLead_InAndLead_OutStatus)
+            result.message += GetErrLOGPar(LOGVal.FillUpMissingOffsetSamplesWithSilence, Props.UserSet.LOGCorVal.FillUpMissingOffsetSamplesWithSilence, LOGLangs(IndLanguage).FillUpMissingOffsetSamplesWithSilence, LOGLangs(IndLanguage).GetYesNoStr(LOGVal.FillUpMissingOffsetSamplesWithSilence), Props.UserSet.LOGCorVal.FillUpMissingOffsetSamplesWithSilenceStatus)
+            result.message += GetErrLOGPar(LOGVal.DeleteLeadingAndTrailingSilentBlocks, Props.UserSet.LOGCorVal.DeleteLeadingAndTrailingSilentBlocks, LOGLangs(IndLanguage).DeleteLeadingAndTrailingSilentBlocks, LOGLangs(IndLanguage).GetYesNoStr(LOGVal.DeleteLeadingAndTrailingSilentBlocks), Props.UserSet.LOGCorVal.DeleteLeadingAndTrailingSilentBlocksStatus)
+            result.message += GetErrLOGPar(LOGVal.NullSamplesUsedInCRCCalculations, Props.UserSet.LOGCorVal.NullSamplesUsedInCRCCalculations, LOGLangs(IndLanguage).NullSamplesUsedInCRCCalculations, LOGLangs(IndLanguage).GetYesNoStr(LOGVal.NullSamplesUsedInCRCCalculations), Props.UserSet.LOGCorVal.NullSamplesUsedInCRCCalculationsStatus)
+            result.message += GetErrLOGPar(LOGVal.GapHandling, Props.UserSet.LOGCorVal.GapHandling, LOGLangs(IndLanguage).GapHandling, LOGLangs(IndLanguage).GetGapHandlingStr(LOGVal.GapHandling), Props.UserSet.LOGCorVal.GapHandlingStatus)
             If rId <> "" Then
                 result.message += rId + vbCrLf
             End If
             ' The leading line break keeps this line apart from the track report.
-            result.message += GetErrEACPar(LOGVal.ThereWereErrors, props.UserSet.LOGCorVal.ThereWereErrors, vbCrLf + LOGLangs(indLanguage_Crutch).ThereWereErrors, props.UserSet.LOGCorVal.ThereWereErrorsStatus)
+            result.message += GetErrEACPar(LOGVal.ThereWereErrors, Props.UserSet.LOGCorVal.ThereWereErrors, vbCrLf + LOGLangs(IndLanguage).ThereWereErrors, Props.UserSet.LOGCorVal.ThereWereErrorsStatus)
 
         Else
             result.message = "No Read This LOG"
@@ -708,17 +704,13 @@ Label1:
         XLDLOGVal.UsedDrive = ""
         Dim sep As String = ":"
         Dim sepChar() As Char = sep.ToCharArray()
-        Dim DifInfo As Integer = 0
         LOGStat.isError = False
         LOGStat.isWarning = False
         Dim result As sErrPar
-        Dim IndLanguage As Integer, NumTr As Integer
-        Dim isLanguage As Boolean = False
         ' n stays -1, no drive in the database, when the log names none.
         Dim iInfo As Integer, jInfo As Integer, n As Integer = -1, m As Integer
 
         Dim stack() As String
-        Dim CorAgains As UserSet.eStatus
 
         Dim LogInd As Integer = strs.Length - 1
         Dim SearchingStr As String
@@ -775,21 +767,21 @@ Label1:
                     If SearchingStr.StartsWith(XLDLOGLangs.ReadOffsetCorrection) Then
                         XLDLOGVal.ReadOffsetCorrection = stack(1).Trim(" ")
                         If (n > -1) AndAlso isAR Then
-                            Call SelectError(XLDLOGVal.ReadOffsetCorrection, Model(n).CorrectionOffset, changeDrive, iInfo, props.UserSet.LOGCorVal.ReadOffsetCorrectionStatus)
+                            Call SelectError(XLDLOGVal.ReadOffsetCorrection, Model(n).CorrectionOffset, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadOffsetCorrectionStatus)
                         End If
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.UseCDParanoiaMode) Then
                         XLDLOGVal.UseCDParanoiaMode = XLDLOGVal.GetYesNoMode(stack(1).Trim(" "))
                         ' Paranoia mode set to Yes counts as matching when the preferred read mode
                         ' is Secure. Any other combination is highlighted against ReadMode.
-                        If Not ((XLDLOGVal.UseCDParanoiaMode = mXLDLOG.sXLDLOG.eYesNo.Yes) And (props.UserSet.LOGCorVal.ReadMode = UserSet.eReadMode.Secure)) Then
-                            Call SelectError(XLDLOGVal.UseCDParanoiaMode, props.UserSet.LOGCorVal.ReadMode, changeDrive, iInfo, props.UserSet.LOGCorVal.ReadModeStatus)
+                        If Not ((XLDLOGVal.UseCDParanoiaMode = mXLDLOG.sXLDLOG.eYesNo.Yes) And (Props.UserSet.LOGCorVal.ReadMode = UserSet.eReadMode.Secure)) Then
+                            Call SelectError(XLDLOGVal.UseCDParanoiaMode, Props.UserSet.LOGCorVal.ReadMode, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadModeStatus)
                         End If
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.DisableAudioCache) Then
                         XLDLOGVal.DisableAudioCache = XLDLOGVal.GetOKNo(stack(1).Trim(" "))
-                        Call SelectError(XLDLOGVal.DisableAudioCache, props.UserSet.LOGCorVal.DefeatAudioCache, changeDrive, iInfo, props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
+                        Call SelectError(XLDLOGVal.DisableAudioCache, Props.UserSet.LOGCorVal.DefeatAudioCache, changeDrive, iInfo, Props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.MakeUseOfC2Pointers) Then
                         XLDLOGVal.MakeUseOfC2Pointers = XLDLOGVal.GetYesNo(stack(1).Trim(" "))
-                        Call SelectError(XLDLOGVal.MakeUseOfC2Pointers, props.UserSet.LOGCorVal.MakeUseOfC2Pointers, changeDrive, iInfo, props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
+                        Call SelectError(XLDLOGVal.MakeUseOfC2Pointers, Props.UserSet.LOGCorVal.MakeUseOfC2Pointers, changeDrive, iInfo, Props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.CRC32HashTestRun) Then
                         aTrack.CRC32HashTestRun = stack(1).Trim(" ")
                         aTrack.CRC32HashTestRunInd = iInfo
@@ -836,13 +828,13 @@ Label1:
         Call GetXLDTrackError(aTrack, changeDrive, rId)
         result.message = ""
         result.Code = eErrPar.Errors
-        If Not ((XLDLOGVal.UseCDParanoiaMode = mXLDLOG.sXLDLOG.eYesNo.Yes) And (props.UserSet.LOGCorVal.ReadMode = UserSet.eReadMode.Secure)) Then
+        If Not ((XLDLOGVal.UseCDParanoiaMode = mXLDLOG.sXLDLOG.eYesNo.Yes) And (Props.UserSet.LOGCorVal.ReadMode = UserSet.eReadMode.Secure)) Then
             ' Passing 1 and 0 forces a mismatch, so the line is reported whenever the paranoia
             ' condition fails, unless ReadModeStatus is NoShow.
-            result.message += GetErrLOGPar(1, 0, XLDLOGLangs.UseCDParanoiaMode, XLDLOGVal.GetYesNoModeStr(XLDLOGVal.UseCDParanoiaMode), props.UserSet.LOGCorVal.ReadModeStatus)
+            result.message += GetErrLOGPar(1, 0, XLDLOGLangs.UseCDParanoiaMode, XLDLOGVal.GetYesNoModeStr(XLDLOGVal.UseCDParanoiaMode), Props.UserSet.LOGCorVal.ReadModeStatus)
         End If
-        result.message += GetErrLOGPar(XLDLOGVal.DisableAudioCache, props.UserSet.LOGCorVal.DefeatAudioCache, XLDLOGLangs.DisableAudioCache, XLDLOGVal.GetOKNoStr(XLDLOGVal.DisableAudioCache), props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
-        result.message += GetErrLOGPar(XLDLOGVal.MakeUseOfC2Pointers, props.UserSet.LOGCorVal.MakeUseOfC2Pointers, XLDLOGLangs.MakeUseOfC2Pointers, XLDLOGVal.GetYesNoStr(XLDLOGVal.MakeUseOfC2Pointers), props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
+        result.message += GetErrLOGPar(XLDLOGVal.DisableAudioCache, Props.UserSet.LOGCorVal.DefeatAudioCache, XLDLOGLangs.DisableAudioCache, XLDLOGVal.GetOKNoStr(XLDLOGVal.DisableAudioCache), Props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
+        result.message += GetErrLOGPar(XLDLOGVal.MakeUseOfC2Pointers, Props.UserSet.LOGCorVal.MakeUseOfC2Pointers, XLDLOGLangs.MakeUseOfC2Pointers, XLDLOGVal.GetYesNoStr(XLDLOGVal.MakeUseOfC2Pointers), Props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
         If n > -1 Then
             If XLDLOGVal.ReadOffsetCorrection = Nothing Then
                 result.message += "Problem with offset (E)" + vbCrLf
@@ -950,13 +942,13 @@ Label1:
             isTestCRC = 1
         End If
         Dim isRangeQuality As Integer
-        If (track.RangeQuality = "") OrElse (props.UserSet.LOGCorVal.RangeQualityStatus = UserSet.eStatus.NoShow) Then
+        If (track.RangeQuality = "") OrElse (Props.UserSet.LOGCorVal.RangeQualityStatus = UserSet.eStatus.NoShow) Then
             isRangeQuality = 0
         Else
             isRangeQuality = 1
         End If
         Dim isTrackQuality As Integer
-        If (track.TrackQuality = "") OrElse (props.UserSet.LOGCorVal.TrackQualityStatus = UserSet.eStatus.NoShow) Then
+        If (track.TrackQuality = "") OrElse (Props.UserSet.LOGCorVal.TrackQualityStatus = UserSet.eStatus.NoShow) Then
             isTrackQuality = 0
         Else
             isTrackQuality = 1
@@ -973,14 +965,14 @@ Label1:
                 rTrack += track.TimingProblem + vbCrLf
                 ChangeStatus(UserSet.eStatus.isError)
             End If
-            If (track.RangeQuality <> "") AndAlso (props.UserSet.LOGCorVal.RangeQualityStatus <> UserSet.eStatus.NoShow) Then
-                rTrack += "  " + track.RangeQuality + eORw(props.UserSet.LOGCorVal.RangeQualityStatus) + vbCrLf
-                ChangeStatus(props.UserSet.LOGCorVal.RangeQualityStatus)
+            If (track.RangeQuality <> "") AndAlso (Props.UserSet.LOGCorVal.RangeQualityStatus <> UserSet.eStatus.NoShow) Then
+                rTrack += "  " + track.RangeQuality + eORw(Props.UserSet.LOGCorVal.RangeQualityStatus) + vbCrLf
+                ChangeStatus(Props.UserSet.LOGCorVal.RangeQualityStatus)
             End If
 
-            If (track.TrackQuality <> "") AndAlso (props.UserSet.LOGCorVal.TrackQualityStatus <> UserSet.eStatus.NoShow) Then
-                rTrack += "  " + track.TrackQuality + eORw(props.UserSet.LOGCorVal.TrackQualityStatus) + vbCrLf
-                ChangeStatus(props.UserSet.LOGCorVal.TrackQualityStatus)
+            If (track.TrackQuality <> "") AndAlso (Props.UserSet.LOGCorVal.TrackQualityStatus <> UserSet.eStatus.NoShow) Then
+                rTrack += "  " + track.TrackQuality + eORw(Props.UserSet.LOGCorVal.TrackQualityStatus) + vbCrLf
+                ChangeStatus(Props.UserSet.LOGCorVal.TrackQualityStatus)
             End If
             ' A test and copy CRC mismatch is always an error. The detail lines and highlighting
             ' depend on changeDrive.
@@ -1290,7 +1282,7 @@ Label1:
     Public Sub SaveLOG(ByVal FileName As String)
         ' The file is overwritten, not appended to, using the encoding chosen in the menu.
         ' WriteLine ends every line, including the last, with the writer's line terminator.
-        Dim swLog As New IO.StreamWriter(FileName, False, getEncoding(CUE_Corrector.Props.UserSet.EncodingLOG))
+        Dim swLog As New IO.StreamWriter(FileName, False, getEncoding(Props.UserSet.EncodingLOG))
         Dim str As String
         For Each str In rtbLOG.Lines
             swLog.WriteLine(str)

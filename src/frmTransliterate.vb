@@ -9,7 +9,7 @@ Public Class frmTransliterate
         ' Добавьте инициализирующий код после вызова InitializeComponent()
     End Sub
 
-    Private Sub frmTranslitiration_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+    Private Sub frmTransliterate_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
         ' Copies TopMost back to frmMain on disposal.
         frmMain.TopMost = Me.TopMost
     End Sub
