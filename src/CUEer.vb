@@ -93,11 +93,7 @@ Class CUEer
          ' "AC-Clippingred"
       End If
       Dim Track As New mCUE.CUETrack
-      Dim BoolTITLE As Boolean = True ' Title.Title = ""
-      Dim BoolPERFORMER As Boolean = False
       Title.CDTEXTFILE.enable = False
-      Dim NumberOfFile As Integer
-      NumberOfFile += 1
       Dim s As String = ""
       Title.Genre = "Other"
       Title.Year = "----"
@@ -108,7 +104,6 @@ Class CUEer
       Title.Performer = s
       Title.Catalog = ""
       Dim lastTocTrack As Integer = mCUE.TOC.Count - 1
-      Dim lastFileTrack As Integer = tmpFILe.Count - 1
       Dim Cumulated As Integer = 0
       For j = 0 To lastTocTrack
          Track.items = New List(Of mCUE.CUEstring)()
@@ -197,7 +192,6 @@ Class CUEer
    ''' file in the FileName folder, one track each.
    ''' </summary>
    Sub VirtuelCUE(FileName As String, isTOC As Boolean)
-      Dim str As String
       Dim tmpFILe As New List(Of String)()
       If isTOC Then
          tmpFILe.Add(IO.Path.GetDirectoryName(FileName) & "\" & IO.Path.GetFileNameWithoutExtension(FileName) & ".wav")
@@ -237,11 +231,7 @@ Class CUEer
       End If
       Dim FILE As New mCUE.FILEstr
       Dim Track As New mCUE.CUETrack
-      Dim BoolTITLE As Boolean = True ' Title.Title = ""
-      Dim BoolPERFORMER As Boolean = False
       Title.CDTEXTFILE.enable = False
-      Dim NumberOfFile As Integer
-      NumberOfFile += 1
       Dim s As String = ""
       Title.Genre = "Other"
       Title.Year = "----"
@@ -263,7 +253,6 @@ Class CUEer
       Dim lastFileTrack As Integer = tmpFILe.Count - 1
       For j = 0 To lastTocTrack
          Track.items = New List(Of mCUE.CUEstring)()
-         NumberOfFile += 1
          If j <= lastFileTrack Then
             FILE.srcFullLine = "FILE """ & IO.Path.GetFileName(tmpFILe(j)) & """ WAVE"
             Files.Add(FILE)
@@ -273,23 +262,23 @@ Class CUEer
          TRAC.Value = CStr(j + 1) & " AUDIO"
          Track.items.Add(TRAC)
          TRAC.Type = mCUE.ElType.Title
-         Dim str1 As String
-         Dim str2 As String
+         Dim fileTitle As String
+         Dim trackTitle As String
          If isTOC Then
             If mCUE.TOC(j).FileName = "" Then
-               str2 = "Unknown Title"
+               trackTitle = "Unknown Title"
             Else
-               str2 = mCUE.TOC(j).FileName
+               trackTitle = mCUE.TOC(j).FileName
             End If
          Else
-            str1 = IO.Path.GetFileNameWithoutExtension(tmpFILe(j))
+            fileTitle = IO.Path.GetFileNameWithoutExtension(tmpFILe(j))
             ' Leading digits and non-word characters are stripped: "01 - Intro" gives "Intro", "02
             ' - 5 Years" gives "Years". If nothing is left, as with "01 - 1999", the raw name is
             ' kept.
-            str2 = Text.RegularExpressions.Regex.Replace(str1, "^([\d\W]+)", "").Trim(" "c)
-            If str2.Length = 0 Then str2 = str1
+            trackTitle = Text.RegularExpressions.Regex.Replace(fileTitle, "^([\d\W]+)", "").Trim(" "c)
+            If trackTitle.Length = 0 Then trackTitle = fileTitle
          End If
-         TRAC.Value = str2
+         TRAC.Value = trackTitle
          Track.items.Add(TRAC)
          TRAC.Type = mCUE.ElType.Performer
          TRAC.Value = s
@@ -334,8 +323,8 @@ Class CUEer
    ''' capped, so 100 minutes prints three digits.
    ''' </summary>
    Function FrameToTime(Frame As Integer) As String
-      Dim m As Integer = CInt(Frame \ 75)
-      Dim h As Integer = CInt(m \ 60)
+      Dim m As Integer = Frame \ 75
+      Dim h As Integer = m \ 60
       FrameToTime = h.ToString.PadLeft(2, "0"c) & ":" & (m - h * 60).ToString.PadLeft(2, "0"c) & ":" & (Frame - m * 75).ToString.PadLeft(2, "0"c)
    End Function
    ''' <summary>
@@ -343,23 +332,16 @@ Class CUEer
    ''' string gives 0.
    ''' </summary>
    Function PregapToFrame(Time As String) As Integer
-      Dim str As String
-      If Time = "" Then
-         str = 0
-      Else
-         Dim timeParts As String() = Time.Split(New Char() {":"c, "."c})
-         str = (CInt(timeParts(0)) * 3600 + CInt(timeParts(1)) * 60 + CInt(timeParts(2))) * 75 + CInt(timeParts(3))
-      End If
-      Return CInt(str)
+      If Time = "" Then Return 0
+      Dim timeParts As String() = Time.Split(New Char() {":"c, "."c})
+      Return (CInt(timeParts(0)) * 3600 + CInt(timeParts(1)) * 60 + CInt(timeParts(2))) * 75 + CInt(timeParts(3))
    End Function
    ''' <summary>
    ''' Expects three parts, m:s and frames: "03:20:00" gives 15000.
    ''' </summary>
    Function TimeToFrame(Time As String) As Integer
-      Dim str As String
       Dim timeParts As String() = Time.Split(New Char() {":"c, "."c})
-      str = (CInt(timeParts(0)) * 60 + CInt(timeParts(1))) * 75 + CInt(timeParts(2))
-      Return CInt(str)
+      Return (CInt(timeParts(0)) * 60 + CInt(timeParts(1))) * 75 + CInt(timeParts(2))
    End Function
    Public Sub ReadCUEFromFile(FileName As String, CUEContent As String())
       If IO.File.Exists(FileName) Then
@@ -470,15 +452,6 @@ Class CUEer
                         TRAC.Value = ""
                         Track.items.Insert(GetIndex(Track, mCUE.ElType.Performer), TRAC)
                      End If
-                     Dim Index_Title As Integer = -1
-                     For i = 0 To Track.items.Count - 1
-                        If Track.items(i).Type = mCUE.ElType.Title Then
-
-                           Index_Title = i
-                           Exit For
-                        End If
-                     Next
-                     If Index_Title = -1 Then Index_Title = 0
                      Tracks.Add(Track)
                   End If
                   Track.items = New List(Of mCUE.CUEstring)()

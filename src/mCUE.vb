@@ -253,8 +253,8 @@ Module mCUE
 #End Region
 
 #Region "File System"
-    Public Function RemoveFile(ByVal srcFileName As String, ByVal dstFileName As String) As sFileReport
-        RemoveFile.Msg = ""
+    Public Function RenameFile(ByVal srcFileName As String, ByVal dstFileName As String) As sFileReport
+        RenameFile.Msg = ""
         ' Runs of backslashes, with any spaces just before them, collapse to one backslash, so "a
         ' \\b" becomes "a\b"; a UNC path's leading "\\" stays. This keeps the case-insensitive
         ' name comparison below from failing on doubled separators.
@@ -264,17 +264,17 @@ Module mCUE
         ' through AppPref.MoveFileEx instead of the move-and-exists check below.
         If srcFileName.ToLower = dstFileName.ToLower Then
             If AppPref.MoveFileEx(srcFileName, dstFileName, 0) Then
-                RemoveFile.Code = FileReport.isOK
+                RenameFile.Code = FileReport.isOK
             Else
-                RemoveFile.Code = FileReport.isError
+                RenameFile.Code = FileReport.isError
             End If
         Else
             Try
                 My.Computer.FileSystem.MoveFile(srcFileName, dstFileName, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs)
                 If File.Exists(dstFileName) Then
-                    RemoveFile.Code = FileReport.isOK
+                    RenameFile.Code = FileReport.isOK
                 Else
-                    RemoveFile.Code = FileReport.isError
+                    RenameFile.Code = FileReport.isError
                 End If
             Catch e As Exception
                 ' A failure, or a move cancelled from the dialogs, returns with Msg empty and Code
@@ -283,14 +283,14 @@ Module mCUE
             End Try
         End If
         ' Success is reported as Renamed, so callers never receive isOK from this function.
-        If RemoveFile.Code = FileReport.isOK Then
-            RemoveFile.Code = FileReport.Renamed
-            RemoveFile.Msg = System.IO.Path.GetFileNameWithoutExtension(srcFileName) & " has been successfully renamed to " & System.IO.Path.GetFileNameWithoutExtension(dstFileName)
+        If RenameFile.Code = FileReport.isOK Then
+            RenameFile.Code = FileReport.Renamed
+            RenameFile.Msg = System.IO.Path.GetFileNameWithoutExtension(srcFileName) & " has been successfully renamed to " & System.IO.Path.GetFileNameWithoutExtension(dstFileName)
         End If
     End Function
 
     ''' <summary>
-    ''' Unlike RemoveFile, success here stays isOK, and a missing source gives NoFind without trying
+    ''' Unlike RenameFile, success here stays isOK, and a missing source gives NoFind without trying
     ''' the move.
     ''' </summary>
     Public Function MoveFile(ByVal srcFileName As String, ByVal dstFileName As String) As sFileReport
@@ -336,7 +336,7 @@ Module mCUE
     End Function
 
 
-    Public Function RemoveFolder(ByVal srcFolder As String, ByVal dstFolder As String) As sFolderReport
+    Public Function RenameFolder(ByVal srcFolder As String, ByVal dstFolder As String) As sFolderReport
         Dim tmpFolder As String
         If System.IO.Directory.Exists(dstFolder) Then
             If String.Compare(srcFolder, dstFolder, True) = 0 Then
@@ -344,20 +344,20 @@ Module mCUE
                 ' "ABBAtmp" and then to "ABBA". If the second move fails, the folder keeps the tmp
                 ' name.
                 tmpFolder = dstFolder & "tmp"
-                RemoveFolder = MoveFolder(srcFolder, tmpFolder)
-                If RemoveFolder.Code = FolderReport.isOK Then
-                    RemoveFolder = MoveFolder(tmpFolder, dstFolder)
+                RenameFolder = MoveFolder(srcFolder, tmpFolder)
+                If RenameFolder.Code = FolderReport.isOK Then
+                    RenameFolder = MoveFolder(tmpFolder, dstFolder)
                 End If
             Else
                 ' Msg carries NEWCUE.Summary.dstFolder, not the dstFolder argument.
-                RemoveFolder.Msg = NEWCUE.Summary.dstFolder
-                RemoveFolder.Code = FolderReport.DstExists
+                RenameFolder.Msg = NEWCUE.Summary.dstFolder
+                RenameFolder.Code = FolderReport.DstExists
             End If
         Else
-            RemoveFolder = MoveFolder(srcFolder, dstFolder)
+            RenameFolder = MoveFolder(srcFolder, dstFolder)
         End If
-        If RemoveFolder.Code = FolderReport.isOK Then
-            RemoveFolder.Msg = System.IO.Path.GetFileName(srcFolder) & " has been successfully renamed to " & System.IO.Path.GetFileName(dstFolder)
+        If RenameFolder.Code = FolderReport.isOK Then
+            RenameFolder.Msg = System.IO.Path.GetFileName(srcFolder) & " has been successfully renamed to " & System.IO.Path.GetFileName(dstFolder)
         End If
     End Function
 
@@ -484,12 +484,12 @@ Module mCUE
 
         ' ё was folded into е above, so it follows the same rules. Е at the start of a word or
         ' after a non-Cyrillic character becomes Ye/ye, so "Ель" becomes "Yel".
-        CYR2LAT = CStr(ReReplace(CYR2LAT, "(^|[^А-Яа-я])Е", "$1Ye")) 'исправление ошибки - транслитерация буквосочетания Е в начале слова или не после русской буквы
-        CYR2LAT = CStr(ReReplace(CYR2LAT, "(^|[^А-Яа-я])е", "$1ye")) 'исправление ошибки - транслитерация буквосочетания Еначале слова или не после русской буквы
+        CYR2LAT = ReReplace(CYR2LAT, "(^|[^А-Яа-я])Е", "$1Ye") 'исправление ошибки - транслитерация буквосочетания Е в начале слова или не после русской буквы
+        CYR2LAT = ReReplace(CYR2LAT, "(^|[^А-Яа-я])е", "$1ye") 'исправление ошибки - транслитерация буквосочетания Еначале слова или не после русской буквы
         ' Е after a vowel, ь or ъ also becomes ye, so "поет" becomes "poyet". These rules must run
         ' before the letter loop, which removes all the Cyrillic they match.
-        CYR2LAT = CStr(ReReplace(CYR2LAT, "([аяоёыиэеуюъьАЯОЁЫИЭЕУЮЪЬ])е", "$1ye"))
-        CYR2LAT = CStr(ReReplace(CYR2LAT, "([аяоёыиэеуюъьАЯОЁЫИЭЕУЮЪЬ])Е", "$1Ye"))
+        CYR2LAT = ReReplace(CYR2LAT, "([аяоёыиэеуюъьАЯОЁЫИЭЕУЮЪЬ])е", "$1ye")
+        CYR2LAT = ReReplace(CYR2LAT, "([аяоёыиэеуюъьАЯОЁЫИЭЕУЮЪЬ])Е", "$1Ye")
 
         ' замена букв
         For J As Integer = 0 To I
@@ -501,9 +501,8 @@ Module mCUE
     End Function
 
     Public Function ReReplace(ByVal ReplaceIn As String, ByVal ReplaceWhat As String, _
-                              ByVal ReplaceWith As String, Optional ByVal IgnoreCase As Boolean = False)
-        ' VBScript.RegExp is late-bound through COM, so the result is an Object and callers wrap
-        ' it in CStr.
+                              ByVal ReplaceWith As String, Optional ByVal IgnoreCase As Boolean = False) As String
+        ' VBScript.RegExp is late-bound through COM.
         Dim Replacer As Object : Replacer = CreateObject("vbscript.regexp")
         Replacer.IgnoreCase = IgnoreCase
         Replacer.Pattern = ReplaceWhat
@@ -564,8 +563,7 @@ Module mCUE
                         Case 1
                             ToEncoding = Encoding.UTF8
                         Case 2
-                            Dim MyUTF8 As New UTF8Encoding(False)
-                            ToEncoding = MyUTF8
+                            ToEncoding = New UTF8Encoding(False)
                         Case 3
                             ToEncoding = Encoding.GetEncoding(1251)
                         Case 4

@@ -187,7 +187,7 @@ Module mCorrect
                 r.Code = FileReport.NoFind
                 r.Msg = f.srcName
             Else
-                r = RemoveFile(src, Path.Combine(folder, dstName & Path.GetExtension(src)))
+                r = RenameFile(src, Path.Combine(folder, dstName & Path.GetExtension(src)))
                 If r.Code = FileReport.Renamed Then
                     Dim ext As String
                     Select Case CType(us.ExtType, mCUE.sExtType)
@@ -223,13 +223,13 @@ Module mCorrect
         Else
             NEWCUE.Summary.srcLOGFullName = srcLog
             NEWCUE.Summary.dstLOGFullName = Path.Combine(folder, cueName & ".log")
-            Report.LOG = RemoveFile(srcLog, NEWCUE.Summary.dstLOGFullName)
+            Report.LOG = RenameFile(srcLog, NEWCUE.Summary.dstLOGFullName)
         End If
 
         If NEWCUE.Title.CDTEXTFILE.enable Then
             Dim srcCdt As String = Path.Combine(folder, NEWCUE.Title.CDTEXTFILE.srcFile)
             If File.Exists(srcCdt) Then
-                Report.CDT = RemoveFile(srcCdt, Path.Combine(folder, cueName & Path.GetExtension(srcCdt)))
+                Report.CDT = RenameFile(srcCdt, Path.Combine(folder, cueName & Path.GetExtension(srcCdt)))
                 If Report.CDT.Code = FileReport.Renamed Then NEWCUE.Title.CDTEXTFILE.dstFile = cueName & Path.GetExtension(srcCdt)
             Else
                 Report.CDT.Code = FileReport.NoFind
@@ -240,7 +240,7 @@ Module mCorrect
 
         ' The CUE: the old one takes the new name, then the new text is written in EncodingOut.
         If NEWCUE.Summary.srcCUEFullName <> "" AndAlso File.Exists(NEWCUE.Summary.srcCUEFullName) Then
-            Report.CUE = RemoveFile(NEWCUE.Summary.srcCUEFullName, NEWCUE.Summary.dstCUEFullName)
+            Report.CUE = RenameFile(NEWCUE.Summary.srcCUEFullName, NEWCUE.Summary.dstCUEFullName)
         Else
             Report.CUE.Code = FileReport.Created
             Report.CUE.Msg = cueName & ".cue has been created"
@@ -261,7 +261,7 @@ Module mCorrect
         Else
             NEWCUE.Summary.dstFolder = CorrectName(FillMask(us.FolderMask, -1), us.ReplaceSymbol, True)
             NEWCUE.Summary.dstFullPath = Path.Combine(NEWCUE.Summary.srcPath, NEWCUE.Summary.dstFolder)
-            Report.Folder = RemoveFolder(folder, NEWCUE.Summary.dstFullPath)
+            Report.Folder = RenameFolder(folder, NEWCUE.Summary.dstFullPath)
             If Report.Folder.Code = FolderReport.isOK Then written = Path.Combine(NEWCUE.Summary.dstFullPath, Path.GetFileName(written))
         End If
         us.Statistics.EditedCUE += 1

@@ -324,8 +324,7 @@ Partial Module mEACLog
          ' or pregaps.
          If (CurLang > -1) Then
             Dim TrackNo As Integer = -1
-            Dim DoL As Integer
-            Dim TmpStr As String
+            Dim labelLength As Integer
             Dim indexStartFile As Integer
             Dim indexEndFile As Integer
 
@@ -337,12 +336,11 @@ Partial Module mEACLog
                ' when it also starts with the Track text.
                If uLine.StartsWith(LOGLangs(CurLang).TrackQuality) Then
                ElseIf uLine.StartsWith(LOGLangs(CurLang).Track) Then
-                  DoL = LOGLangs(CurLang).Track.Length
+                  labelLength = LOGLangs(CurLang).Track.Length
                   ' Only a Track line whose remainder is an integer opens a track section. Track N
                   ' updates TOC row N-1. Any other Track line sets TrackNo to -1, so CRC, file
                   ' name and pregap lines are ignored until the next numbered track.
-                  If Integer.TryParse(uLine.Substring(DoL).Trim(" "), TrackNo) Then ' Only TOC needed
-                     TrackNo = CInt(uLine.Substring(DoL).Trim(" "))
+                  If Integer.TryParse(uLine.Substring(labelLength).Trim(" "), TrackNo) Then ' Only TOC needed
                      ' The row is reloaded from the table so each later field update writes back
                      ' the whole row with the fields already set.
                      EACTOC = TOC.Item(TrackNo - 1)
@@ -353,17 +351,17 @@ Partial Module mEACLog
                   If TrackNo > -1 Then
                      ' EACTOC is a Structure copy, so every change must be stored back into the
                      ' table to take effect.
-                     DoL = LOGLangs(CurLang).CRCTest.Length : EACTOC.CRCTest = uLine.Substring(DoL).Trim(" ")
+                     labelLength = LOGLangs(CurLang).CRCTest.Length : EACTOC.CRCTest = uLine.Substring(labelLength).Trim(" ")
                      TOC.Item(TrackNo - 1) = EACTOC
                   End If
                ElseIf uLine.StartsWith(LOGLangs(CurLang).CRCCopy) Then
                   If TrackNo > -1 Then
-                     DoL = LOGLangs(CurLang).CRCCopy.Length : EACTOC.CRCCopy = uLine.Substring(DoL).Trim(" ")
+                     labelLength = LOGLangs(CurLang).CRCCopy.Length : EACTOC.CRCCopy = uLine.Substring(labelLength).Trim(" ")
                      TOC.Item(TrackNo - 1) = EACTOC
                   End If
                ElseIf uLine.StartsWith(LOGLangs(CurLang).Filename) Then
                   If TrackNo > -1 Then
-                     DoL = LOGLangs(CurLang).Filename.Length : EACTOC.Filename = uLine.Substring(DoL).Trim(" ")
+                     labelLength = LOGLangs(CurLang).Filename.Length : EACTOC.Filename = uLine.Substring(labelLength).Trim(" ")
                      ' The file name is cut down to its base name between the last backslash and
                      ' the last dot. Then leading digits and non-word characters are removed, e.g.
                      ' "C:\Music\01 - Song.wav" gives "01 - Song" and then "Song".
@@ -373,13 +371,12 @@ Partial Module mEACLog
                      If indexEndFile < indexStartFile Then
                         indexEndFile = EACTOC.Filename.Length
                      End If
-                     TmpStr = System.Text.RegularExpressions.Regex.Replace(EACTOC.Filename.Substring(indexStartFile, (indexEndFile - indexStartFile)), "^([\d\W]+)", "", System.Text.RegularExpressions.RegexOptions.Multiline)
-                     EACTOC.Filename = TmpStr
+                     EACTOC.Filename = System.Text.RegularExpressions.Regex.Replace(EACTOC.Filename.Substring(indexStartFile, (indexEndFile - indexStartFile)), "^([\d\W]+)", "", System.Text.RegularExpressions.RegexOptions.Multiline)
                      TOC.Item(TrackNo - 1) = EACTOC
                   End If
                ElseIf uLine.StartsWith(LOGLangs(CurLang).PreGapLenght) Then
                   If TrackNo > -1 Then
-                     DoL = LOGLangs(CurLang).PreGapLenght.Length : EACTOC.PreGapLenght = uLine.Substring(DoL).Trim(" ")
+                     labelLength = LOGLangs(CurLang).PreGapLenght.Length : EACTOC.PreGapLenght = uLine.Substring(labelLength).Trim(" ")
                      TOC.Item(TrackNo - 1) = EACTOC
                   End If
                End If

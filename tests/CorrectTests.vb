@@ -126,20 +126,20 @@ Public Class CorrectTests
     <Fact>
     Sub FileAndFolderMoves_ReportTheirOutcome()
         Dim folder As String = NewFolder()
-        Dim missing As mCUE.sFileReport = mCUE.RemoveFile(Path.Combine(folder, "none.wav"), Path.Combine(folder, "b.wav"))
+        Dim missing As mCUE.sFileReport = mCUE.RenameFile(Path.Combine(folder, "none.wav"), Path.Combine(folder, "b.wav"))
         Assert.Equal(mCUE.FileReport.isError, missing.Code)
         Assert.Equal("", missing.Msg)
         WriteText(folder, "a.wav", "")
-        Assert.Equal(mCUE.FileReport.Renamed, mCUE.RemoveFile(Path.Combine(folder, "a.wav"), Path.Combine(folder, "A.wav")).Code)
+        Assert.Equal(mCUE.FileReport.Renamed, mCUE.RenameFile(Path.Combine(folder, "a.wav"), Path.Combine(folder, "A.wav")).Code)
         Assert.Equal({"A.wav"}, Names(folder))
 
         Dim parent As String = NewFolder()
         Directory.CreateDirectory(Path.Combine(parent, "abba"))
         Directory.CreateDirectory(Path.Combine(parent, "other"))
-        Assert.Equal(mCUE.FolderReport.DstExists, mCUE.RemoveFolder(Path.Combine(parent, "abba"), Path.Combine(parent, "other")).Code)
-        Assert.Equal(mCUE.FolderReport.isOK, mCUE.RemoveFolder(Path.Combine(parent, "abba"), Path.Combine(parent, "ABBA")).Code)
+        Assert.Equal(mCUE.FolderReport.DstExists, mCUE.RenameFolder(Path.Combine(parent, "abba"), Path.Combine(parent, "other")).Code)
+        Assert.Equal(mCUE.FolderReport.isOK, mCUE.RenameFolder(Path.Combine(parent, "abba"), Path.Combine(parent, "ABBA")).Code)
         Assert.Equal({"ABBA", "other"}, Names(parent))
-        Assert.Equal(mCUE.FolderReport.NoFind, mCUE.RemoveFolder(Path.Combine(parent, "gone"), Path.Combine(parent, "new")).Code)
+        Assert.Equal(mCUE.FolderReport.NoFind, mCUE.RenameFolder(Path.Combine(parent, "gone"), Path.Combine(parent, "new")).Code)
 
         ' A sheet whose folder is gone leaves nothing to correct.
         Dim f As frmMain = MainForm()
