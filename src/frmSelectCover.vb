@@ -95,21 +95,21 @@ Public Class frmSelectCover
         ClearImg()
         Dim Exist As Boolean
         Dim ImgInfo As IO.FileInfo
-        Dim sft As Integer
+        Dim fileSize As Integer
         ' A SrcName starting with "?" is followed by an index into pictFrames for an embedded
-        ' picture. sft is then the size of that picture's data.
+        ' picture. fileSize is then the size of that picture's data.
         If SrcName.StartsWith("?") Then
             Dim bytes = pictFrames(SrcName.Substring(1)).Data.Data
             ' The MemoryStream is left open because Image.FromStream needs its stream for the life
             ' of the image.
             srcImg = Image.FromStream(New IO.MemoryStream(bytes))
-            sft = bytes.Length
+            fileSize = bytes.Length
             Exist = True
         Else
             ImgInfo = New IO.FileInfo(SrcName)
             Exist = ImgInfo.Exists
             If Exist Then
-                sft = ImgInfo.Length
+                fileSize = ImgInfo.Length
                 ' Image.FromFile keeps the file locked until srcImg is disposed in ClearImg.
                 srcImg = Image.FromFile(SrcName)
             End If
@@ -122,11 +122,11 @@ Public Class frmSelectCover
             Dim Sum As Double
             ' Above 950000 bytes the size shows in MB. So 950001 bytes reads "0.91 MB", while
             ' 950000 bytes reads "927.73 KB".
-            If sft > 950000 Then
-                Sum = sft / (1024 * 1024)
+            If fileSize > 950000 Then
+                Sum = fileSize / (1024 * 1024)
                 size = Sum.ToString("N") & " MB"
             Else
-                Sum = sft / 1024
+                Sum = fileSize / 1024
                 size = Sum.ToString("N") & " KB"
             End If
             ' For a bitmap, PhysicalDimension is in pixels.

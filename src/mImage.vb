@@ -32,7 +32,6 @@ Public Module mImage
    ''' so a failure gives no message.
    ''' </summary>
    Public Sub createCover(ByVal SourceName As String, ByVal DestName As String, ByVal dstFormat As ePictureFormat)
-      Dim MaxAttempts As Integer = 3
       Dim dest As sImage = Nothing, src As sImage = Nothing
       Dim newSize As Size = Nothing
       Dim srcRect, destRect As Rectangle
@@ -209,9 +208,7 @@ Public Module mImage
    End Function
 
    Function GetMimeTypeByFileName(ByVal FileName As String) As String
-      Dim ext As String = Path.GetExtension(FileName).ToLower
-      Dim _mime As String = GetMimeTypeByFileExt(ext)
-      Return _mime
+      Return GetMimeTypeByFileExt(Path.GetExtension(FileName).ToLower)
    End Function
    ''' <summary>
    ''' Only lowercase extensions match, so direct callers must lowercase first. Anything unknown

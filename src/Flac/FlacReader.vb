@@ -41,7 +41,7 @@ Class FlacReader
     ''' holds pointers to them. Passing them to init_file alone would let them be collected
     ''' mid-decode.
     ''' </summary>
-    Dim writ As WriteCallback
+    Dim write As WriteCallback
     Dim metadata As MetadataCallback
     Dim err As ErrorCallback
 
@@ -57,11 +57,11 @@ Class FlacReader
         If context = IntPtr.Zero Then
         End If
 
-        writ = New WriteCallback(AddressOf FWrite)
+        write = New WriteCallback(AddressOf FWrite)
         metadata = New MetadataCallback(AddressOf FMetadata)
         err = New ErrorCallback(AddressOf FError)
         ' Initialize decoder.
-        Dim status As Integer = FLAC__stream_decoder_init_file(context, input, writ, _
+        Dim status As Integer = FLAC__stream_decoder_init_file(context, input, write, _
          metadata, err, IntPtr.Zero)
         If status <> 0 Then
             mdlCalcCRC.CRChaveError = True
