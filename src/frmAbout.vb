@@ -31,7 +31,7 @@ Public Class frmAbout
 
     End Sub
 
-    Private Sub linkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Определяем целевую страницу
         Dim target As String = CStr(e.Link.LinkData)
         OpenExplore(target)

@@ -103,11 +103,11 @@ Public Class frmFreeDB
         If Not cbEncoding.Focused Then Exit Sub
         Props.UserSet.FreeDBEncoding = CType(cbEncoding.SelectedIndex, UserSet.eFreeDBEncoding)
         'Listing Interprete - Album
-        For Each dgw As DataGridViewRow In dgwSelectAlbum.Rows
+        For Each row As DataGridViewRow In dgwSelectAlbum.Rows
             ' Converts from the hidden raw columns, so switching encodings repeatedly never
             ' converts already-converted text.
-            dgw.Cells("Artist").Value = mFreeDB.ConvertISO(CStr(dgw.Cells("defArtist").Value))
-            dgw.Cells("Album").Value = mFreeDB.ConvertISO(CStr(dgw.Cells("defAlbum").Value))
+            row.Cells("Artist").Value = mFreeDB.ConvertISO(CStr(row.Cells("defArtist").Value))
+            row.Cells("Album").Value = mFreeDB.ConvertISO(CStr(row.Cells("defAlbum").Value))
         Next
         ShowTrackList()
     End Sub

@@ -2,9 +2,9 @@ Public Class frmStatistics
     Public Sub New()
         InitializeComponent()
         Me.TopMost = frmMain.TopMost
-        ShowStatictics()
+        ShowStatistics()
     End Sub
-    Public Sub ShowStatictics()
+    Public Sub ShowStatistics()
         lStartupProgram.Text = mCUE.Props.UserSet.Statistics.StartupProgram
         lEditedCUE.Text = mCUE.Props.UserSet.Statistics.EditedCUE
     End Sub
