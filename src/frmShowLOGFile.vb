@@ -170,10 +170,10 @@ Public Class frmShowLOGFile
                     Try
                         ' Every argument is evaluated before Model.Add, so a line with fewer than
                         ' four '|' fields throws at Row(3) and is skipped before either list
-                        ' grows. This keeps val and Model index-aligned, and the parser relies on
+                        ' grows. This keeps DriveKeys and Model index-aligned, and the parser relies on
                         ' that.
                         Model.Add(New sARCDDriveOffset(Row(0), Row(1), Row(2), Row(3)))
-                        val.Add(System.Text.RegularExpressions.Regex.Replace(Row(0).ToLower, "[\W-_/]", ""))
+                        DriveKeys.Add(System.Text.RegularExpressions.Regex.Replace(Row(0).ToLower, "[\W-_/]", ""))
                     Catch ex As Exception
                     End Try
                 Loop
@@ -384,16 +384,16 @@ Public Class frmShowLOGFile
                     ' "HL-DT-ST XYZ" becomes "hl-dt-st xyz", then "lgelectronics xyz", then
                     ' "lgelectronicsxyz".
                     result_ = result_.Replace("jlms", "liteon").Replace("hl-dt-st", "lgelectronics").Replace("matshita", "panasonic")
-                    ' This must match the normalisation used when val was built from the offset
+                    ' This must match the normalisation used when DriveKeys was built from the offset
                     ' file. The pattern removes every non-word character and also underscores, so
                     ' "a_b-c/d" becomes "abcd".
                     result_ = System.Text.RegularExpressions.Regex.Replace(result_, "[\W-_/]", "")
                     If isAR Then
-                        n = val.IndexOf(result_)
+                        n = DriveKeys.IndexOf(result_)
                         If n > -1 Then
                             ' When two database entries normalise to the same key, the one with
                             ' more submissions wins. Only the first two matches are compared.
-                            m = val.IndexOf(result_, n + 1)
+                            m = DriveKeys.IndexOf(result_, n + 1)
                             If m > -1 Then
                                 If CInt(Model(m).SubmittedBy) > CInt(Model(n).SubmittedBy) Then n = m
                             End If
@@ -738,9 +738,9 @@ Label1:
                 result_ = result_.Replace("jlms", "liteon").Replace("hl-dt-st", "lgelectronics").Replace("matshita", "panasonic")
                 result_ = System.Text.RegularExpressions.Regex.Replace(result_, "[\W-_/]", "")
                 If isAR Then
-                    n = val.IndexOf(result_)
+                    n = DriveKeys.IndexOf(result_)
                     If n > -1 Then
-                        m = val.IndexOf(result_, n + 1)
+                        m = DriveKeys.IndexOf(result_, n + 1)
                         If m > -1 Then
                             If CInt(Model(m).SubmittedBy) > CInt(Model(n).SubmittedBy) Then n = m
                         End If

@@ -23,7 +23,10 @@ Module vars
       End Sub
    End Structure
    Public Model As New List(Of sARCDDriveOffset)
-   Public val As New List(Of String)
+   ''' <summary>
+   ''' The drive names of Model, lower case without punctuation, at the same indexes.
+   ''' </summary>
+   Public DriveKeys As New List(Of String)
    Public Enum eCrop
       auto = -1
       all = 0
