@@ -373,7 +373,7 @@ Public Class frmImport
     ''' mask match literally. Letters and digits are copied as they are, and so is what needs no
     ''' escape, such as "_" or an uncased letter. Example: ". - " becomes "\.\ -\ ".
     ''' </summary>
-    Private Function RegexReplace(ByVal srcStr) As String
+    Private Function RegexReplace(ByVal srcStr As String) As String
         ' меняет маску(srcStr) LN на реальную
         Dim tmpStr As String = ""
         For i As Integer = 0 To srcStr.Length - 1
@@ -396,9 +396,6 @@ Public Class frmImport
         Dim intcount As Integer = 0
         Dim m As MatchCollection
         Dim str As String
-        Dim lint As Integer
-        Dim lres As String()
-        Dim NN, title, performer, songwriter As String
 
         Dim lines As String() = rtbImport.Lines
         str = cbMask.Text
@@ -420,15 +417,13 @@ Public Class frmImport
         str = Regex.Replace(str, "(\>\.\*\?\))(.*?)$", New MatchEvaluator(AddressOf RegexReplaceEnd), RegexOptions.RightToLeft)
         str = Regex.Replace(str, "(\>\.\*\?\))(.*?)(\(\?\<)", New MatchEvaluator(AddressOf RegexReplaceBetween))
 
-        lint = lines.Length - 1
-
         ' Anchoring at the end lets the lazy last group stretch to the end of the line. There is
         ' no start anchor.
         str &= "$"
 
         dgvMain.Rows.Clear()
 
-        For intcount = 0 To lint
+        For intcount = 0 To lines.Length - 1
 
             Dim stmp As String = lines(intcount)
 
@@ -451,14 +446,8 @@ Public Class frmImport
                 Exit For
             Next
 
-            NN = reg.NN
-            title = reg.title
-            performer = reg.performer
-            songwriter = reg.songwriter
-
             ' Order must follow the grid columns Num, Performer, Title, Songwriter.
-            lres = New String() {NN, performer, title, songwriter}
-            dgvMain.Rows.Add(lres)
+            dgvMain.Rows.Add(New String() {reg.NN, reg.performer, reg.title, reg.songwriter})
 
         Next
     End Sub
