@@ -37,7 +37,7 @@ Class CUEer
       Public dstCUEFullName As String
       Public srcImgFullName As String
       Public dstImgFullName As String
-      Public TypeOfRipe As mCUE.TypeOfRip
+      Public TypeOfRip As mCUE.TypeOfRip
    End Structure
    Structure CUEPref
       Public comparison As StringComparison
@@ -185,7 +185,7 @@ Class CUEer
          End If
          Tracks.Add(Track)
       Next
-      Summary.TypeOfRipe = mCUE.TypeOfRip.virtual
+      Summary.TypeOfRip = mCUE.TypeOfRip.virtual
    End Sub
    ''' <summary>
    ''' Builds a sheet either from the TOC over one wav named after FileName, or from every audio
@@ -206,10 +206,10 @@ Class CUEer
          For Each ext As String In mCUE.myAppPref.extAudioFiles
             tmpFILe.AddRange(IO.Directory.GetFiles(FileName, "*." & ext, IO.SearchOption.TopDirectoryOnly).OrderBy(Function(f) f, StringComparer.OrdinalIgnoreCase))
          Next
-         ' With no audio files, only TypeOfRipe changes; the title and lists are left as they
+         ' With no audio files, only TypeOfRip changes; the title and lists are left as they
          ' were.
          If tmpFILe.Count = 0 Then
-            Summary.TypeOfRipe = mCUE.TypeOfRip.unknow
+            Summary.TypeOfRip = mCUE.TypeOfRip.unknow
             Exit Sub
          End If
       End If
@@ -316,7 +316,7 @@ Class CUEer
          End If
          Tracks.Add(Track)
       Next
-      Summary.TypeOfRipe = mCUE.TypeOfRip.virtual
+      Summary.TypeOfRip = mCUE.TypeOfRip.virtual
    End Sub
    ''' <summary>
    ''' Output is mm:ss:ff at 75 frames per second despite the variable names. Minutes are not
@@ -368,7 +368,7 @@ Class CUEer
          Dim CUEFileEncoding As System.Text.Encoding
          ' A virtual sheet is parsed from CUEContent. FileName must still exist, or the whole
          ' method does nothing.
-         If Summary.TypeOfRipe <> mCUE.TypeOfRip.virtual Then
+         If Summary.TypeOfRip <> mCUE.TypeOfRip.virtual Then
             CUEFileEncoding = mCUE.getEncoding(mCUE.Props.UserSet.EncodingIn)
             ReadFromFile = IO.File.ReadAllLines(FileName, CUEFileEncoding)
          Else
@@ -567,13 +567,13 @@ Class CUEer
          End If
          ' The rip type follows the count of FILE lines: more than one means tracks, one means
          ' image, none means unknow. It is left unchanged while mCUE.NEWCUE is virtual.
-         If mCUE.NEWCUE.Summary.TypeOfRipe <> mCUE.TypeOfRip.virtual Then
+         If mCUE.NEWCUE.Summary.TypeOfRip <> mCUE.TypeOfRip.virtual Then
             If NumberOfFile > 1 Then
-               Summary.TypeOfRipe = mCUE.TypeOfRip.tracks
+               Summary.TypeOfRip = mCUE.TypeOfRip.tracks
             ElseIf NumberOfFile = 1 Then
-               Summary.TypeOfRipe = mCUE.TypeOfRip.image
+               Summary.TypeOfRip = mCUE.TypeOfRip.image
             Else
-               Summary.TypeOfRipe = mCUE.TypeOfRip.unknow
+               Summary.TypeOfRip = mCUE.TypeOfRip.unknow
             End If
          End If
       End If

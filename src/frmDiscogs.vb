@@ -7,7 +7,6 @@ Imports System.Net
 Partial Public Class frmDiscogs
     Private getQuery As Boolean = False
     Private isOK As Boolean = False
-    Private code As String
     'Istanzio un nuovo XmlDocument
     Public m_xmld As XmlDocument
     Public trackList As List(Of String)

@@ -135,7 +135,7 @@ Public Class frmMain
         NEWCUE.VirtuelCUE(Folder, False)
         NEWCUE.ParsingCUEFILESstr()
         RefreshCUE(True)
-        If NEWCUE.Summary.TypeOfRipe = mCUE.TypeOfRip.unknow Then tbCUE.Text = "No audio files found in " & Folder
+        If NEWCUE.Summary.TypeOfRip = mCUE.TypeOfRip.unknow Then tbCUE.Text = "No audio files found in " & Folder
     End Sub
 
     ''' <summary>

@@ -249,7 +249,7 @@ Partial Module mEACLog
       Dim sa() As String
       Dim line As String
       Dim CurLang As Integer = -1
-      Dim ChrCount As Integer = 0
+      Dim nonBlankLines As Integer = 0
       Dim TitlePerf As String
 
       ' TitlePerf keeps the trimmed current line after the loop. The CRC pass starts from it, so
@@ -260,11 +260,11 @@ Partial Module mEACLog
          line = myStream.ReadLine()
          TitlePerf = line.Trim(" ")
          If TitlePerf <> "" Then
-            ChrCount += 1
+            nonBlankLines += 1
             ' The third non-blank line is read as "Performer / Title", split at the first slash,
             ' e.g. "Artist / Album" gives Performer "Artist" and Title "Album". Without a slash
             ' the defaults stay.
-            If ChrCount = 3 Then
+            If nonBlankLines = 3 Then
                Dim X1 As Integer = TitlePerf.IndexOf("/")
                If X1 > -1 Then
                   TOCTitle.Title = TitlePerf.Substring(X1 + 1).Trim(" ")

@@ -61,7 +61,7 @@ Public Class CUEerTests
     Sub FileLines_GiveTheRipType()
         Dim image As CUEer = Read("FILE ""CD Image.flac"" WAVE" & vbCrLf & "  TRACK 01 AUDIO" & vbCrLf & "    INDEX 01 00:00:00" & vbCrLf & _
             "  TRACK 02 AUDIO" & vbCrLf & "    INDEX 01 04:00:00" & vbCrLf)
-        Assert.Equal(mCUE.TypeOfRip.image, image.Summary.TypeOfRipe)
+        Assert.Equal(mCUE.TypeOfRip.image, image.Summary.TypeOfRip)
         image.ParsingCUEFILESstr()
         Assert.Equal("CD Image", image.Files(0).srcName)
         Assert.Equal("flac", image.Files(0).ExtFromCUE)
@@ -69,11 +69,11 @@ Public Class CUEerTests
 
         Dim tracks As CUEer = Read("FILE ""01.wav"" WAVE" & vbCrLf & "  TRACK 01 AUDIO" & vbCrLf & "    INDEX 01 00:00:00" & vbCrLf & _
             "  FILE ""02.wav"" WAVE" & vbCrLf & "  TRACK 02 AUDIO" & vbCrLf & "    INDEX 01 00:00:00" & vbCrLf)
-        Assert.Equal(mCUE.TypeOfRip.tracks, tracks.Summary.TypeOfRipe)
+        Assert.Equal(mCUE.TypeOfRip.tracks, tracks.Summary.TypeOfRip)
         ' Files gets the trimmed line, the track keeps the line as read.
         Assert.Equal("FILE ""02.wav"" WAVE", tracks.Files(1).srcFullLine)
         Assert.Equal("  FILE ""02.wav"" WAVE", tracks.Tracks(0).items.Last().Value)
 
-        Assert.Equal(mCUE.TypeOfRip.unknow, Read("TITLE ""x""" & vbCrLf).Summary.TypeOfRipe)
+        Assert.Equal(mCUE.TypeOfRip.unknow, Read("TITLE ""x""" & vbCrLf).Summary.TypeOfRip)
     End Sub
 End Class
