@@ -348,7 +348,7 @@ Public Class frmShowLOGFile
         Dim result As sErrPar
         Dim isLanguage As Boolean = False
 
-        Dim stack() As String
+        Dim parts() As String
 
         Dim LogInd As Integer = strs.Length - 1
         Dim IndLanguage As Integer = -1
@@ -439,11 +439,10 @@ Label1:
                 SearchingStr = strs(iInfo)
                 If SearchingStr <> "" Then
                     ' The split is on the first colon only, so values that contain colons, such as
-                    ' times, stay whole in stack(1).
-                    stack = SearchingStr.Split(sepChar, 2)
-                    Dim stckLength As Integer = stack.Length
-                    If stckLength > 1 Then
-                        result_ = stack(0).Trim
+                    ' times, stay whole in parts(1).
+                    parts = SearchingStr.Split(sepChar, 2)
+                    If parts.Length > 1 Then
+                        result_ = parts(0).Trim
                         SearchingStr = SearchingStr.Trim
                         If SearchingStr.StartsWith(LOGLangs(IndLanguage).CombinedReadWriteOffsetCorrection) Then
                             LOGVal.CombinedReadWriteOffsetCorrection = True
@@ -460,7 +459,7 @@ Label1:
                             aTrack.TimingProblem += "  " + SearchingStr + " (E)" + vbCrLf
                         End If
 
-                        SearchingStr = stack(1).Trim
+                        SearchingStr = parts(1).Trim
                         Select Case result_
                             Case LOGLangs(IndLanguage).ReadMode
                                 ' Extra colons around the value are removed before the mode is
@@ -710,7 +709,7 @@ Label1:
         ' n stays -1, no drive in the database, when the log names none.
         Dim iInfo As Integer, jInfo As Integer, n As Integer = -1, m As Integer
 
-        Dim stack() As String
+        Dim parts() As String
 
         Dim LogInd As Integer = strs.Length - 1
         Dim SearchingStr As String
@@ -760,48 +759,48 @@ Label1:
         For iInfo = 0 To LogInd
             SearchingStr = strs(iInfo)
             If SearchingStr <> "" Then
-                stack = SearchingStr.Split(sepChar, 2)
-                If stack.Length > 1 Then
-                    result_ = stack(0).Trim(" ")
+                parts = SearchingStr.Split(sepChar, 2)
+                If parts.Length > 1 Then
+                    result_ = parts(0).Trim(" ")
                     SearchingStr = SearchingStr.Trim(" ")
                     If SearchingStr.StartsWith(XLDLOGLangs.ReadOffsetCorrection) Then
-                        XLDLOGVal.ReadOffsetCorrection = stack(1).Trim(" ")
+                        XLDLOGVal.ReadOffsetCorrection = parts(1).Trim(" ")
                         If (n > -1) AndAlso isAR Then
                             Call SelectError(XLDLOGVal.ReadOffsetCorrection, Model(n).CorrectionOffset, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadOffsetCorrectionStatus)
                         End If
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.UseCDParanoiaMode) Then
-                        XLDLOGVal.UseCDParanoiaMode = XLDLOGVal.GetYesNoMode(stack(1).Trim(" "))
+                        XLDLOGVal.UseCDParanoiaMode = XLDLOGVal.GetYesNoMode(parts(1).Trim(" "))
                         ' Paranoia mode set to Yes counts as matching when the preferred read mode
                         ' is Secure. Any other combination is highlighted against ReadMode.
                         If Not ((XLDLOGVal.UseCDParanoiaMode = mXLDLOG.sXLDLOG.eYesNo.Yes) And (Props.UserSet.LOGCorVal.ReadMode = UserSet.eReadMode.Secure)) Then
                             Call SelectError(XLDLOGVal.UseCDParanoiaMode, Props.UserSet.LOGCorVal.ReadMode, changeDrive, iInfo, Props.UserSet.LOGCorVal.ReadModeStatus)
                         End If
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.DisableAudioCache) Then
-                        XLDLOGVal.DisableAudioCache = XLDLOGVal.GetOKNo(stack(1).Trim(" "))
+                        XLDLOGVal.DisableAudioCache = XLDLOGVal.GetOKNo(parts(1).Trim(" "))
                         Call SelectError(XLDLOGVal.DisableAudioCache, Props.UserSet.LOGCorVal.DefeatAudioCache, changeDrive, iInfo, Props.UserSet.LOGCorVal.DefeatAudioCacheStatus)
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.MakeUseOfC2Pointers) Then
-                        XLDLOGVal.MakeUseOfC2Pointers = XLDLOGVal.GetYesNo(stack(1).Trim(" "))
+                        XLDLOGVal.MakeUseOfC2Pointers = XLDLOGVal.GetYesNo(parts(1).Trim(" "))
                         Call SelectError(XLDLOGVal.MakeUseOfC2Pointers, Props.UserSet.LOGCorVal.MakeUseOfC2Pointers, changeDrive, iInfo, Props.UserSet.LOGCorVal.MakeUseOfC2PointersStatus)
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.CRC32HashTestRun) Then
-                        aTrack.CRC32HashTestRun = stack(1).Trim(" ")
+                        aTrack.CRC32HashTestRun = parts(1).Trim(" ")
                         aTrack.CRC32HashTestRunInd = iInfo
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.CRC32Hash) Then
-                        aTrack.CRC32Hash = stack(1).Trim(" ")
+                        aTrack.CRC32Hash = parts(1).Trim(" ")
                         aTrack.CRC32Hashind = iInfo
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.ReadError) Then
                         ' The count after the colon is converted to Integer, and non-numeric text
                         ' throws. Only counts above zero are recorded and highlighted.
-                        Dim i As Integer = stack(1).Trim(" ")
+                        Dim i As Integer = parts(1).Trim(" ")
                         If i > 0 Then
-                            aTrack.ReadError = stack(1)
+                            aTrack.ReadError = parts(1)
                             jInfo = rtbLOG.GetFirstCharIndexFromLine(iInfo)
                             jInfo = jInfo + strs(iInfo).IndexOf(":") + 1
                             Call selectColor(jInfo, strs(iInfo).Length - strs(iInfo).IndexOf(":"), changeDrive, UserSet.eStatus.isError)
                         End If
                     ElseIf SearchingStr.StartsWith(XLDLOGLangs.InconsistencyInErrorSectors) Then
-                        Dim i As Integer = stack(1).Trim(" ")
+                        Dim i As Integer = parts(1).Trim(" ")
                         If i > 0 Then
-                            aTrack.InconsistencyInErrorSectors = stack(1)
+                            aTrack.InconsistencyInErrorSectors = parts(1)
                             jInfo = rtbLOG.GetFirstCharIndexFromLine(iInfo)
                             jInfo = jInfo + strs(iInfo).IndexOf(":") + 1
                             Call selectColor(jInfo, strs(iInfo).Length - strs(iInfo).IndexOf(":"), changeDrive, UserSet.eStatus.isError)
