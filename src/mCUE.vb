@@ -556,28 +556,7 @@ Module mCUE
                 ToEncoding = Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage)
             Else
                 'ToNonUnicodeEncoding
-                If Props.UserSet.EncodingOut < 10 Then
-                    ' This is the same index table as getEncoding, so both must be changed
-                    ' together.
-                    Select Case Props.UserSet.EncodingOut
-                        Case 1
-                            ToEncoding = Encoding.UTF8
-                        Case 2
-                            ToEncoding = New UTF8Encoding(False)
-                        Case 3
-                            ToEncoding = Encoding.GetEncoding(1251)
-                        Case 4
-                            ToEncoding = Encoding.GetEncoding(1252)
-                        Case 5
-                            ToEncoding = Encoding.GetEncoding(28591)
-                        Case 6
-                            ToEncoding = Encoding.GetEncoding(20866)
-                        Case Else
-                            ToEncoding = Encoding.Default
-                    End Select
-                Else
-                    ToEncoding = Encoding.GetEncoding(Props.UserSet.EncodingOut)
-                End If
+                ToEncoding = getEncoding(Props.UserSet.EncodingOut)
             End If
             For I As Integer = 0 To s.Length - 1
                 c = s(I)
